@@ -1,0 +1,4 @@
+Partial Public Class Defaults
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class Defaults
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents T3MaxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents T3MaxLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents T3P2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents T3W2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents T3W2W As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents T3WW As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents T3EndCapRound As System.Windows.Forms.RadioButton
+    Friend WithEvents T3EndCapFlat As System.Windows.Forms.RadioButton
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents T3Height As System.Windows.Forms.TextBox
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents T3Arc As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Flat As System.Windows.Forms.RadioButton
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents T3Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Panel16 As System.Windows.Forms.Panel
+    Friend WithEvents T3Angle As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Ortho As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents T3Signal As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Ground As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Power As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Bulge As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Panel18 As System.Windows.Forms.Panel
+    Friend WithEvents T3Guide As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Ring As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Distance As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents T3Active As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents T4MaxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents T4MaxLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents T4P2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class Defaults
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents T4W2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents T4W2W As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents T4WW As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Panel20 As System.Windows.Forms.Panel
+    Friend WithEvents T4EndCapRound As System.Windows.Forms.RadioButton
+    Friend WithEvents T4EndCapFlat As System.Windows.Forms.RadioButton
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents T4Height As System.Windows.Forms.TextBox
+    Friend WithEvents Panel21 As System.Windows.Forms.Panel
+    Friend WithEvents T4Arc As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Flat As System.Windows.Forms.RadioButton
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents T4Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Friend WithEvents T4Angle As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Ortho As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents T4Signal As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Ground As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Power As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Bulge As System.Windows.Forms.TextBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents T4Guide As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Ring As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Distance As System.Windows.Forms.TextBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents T4Active As System.Windows.Forms.CheckBox
+    Friend WithEvents SaveBton As System.Windows.Forms.Button
+    Friend WithEvents LoadBton As System.Windows.Forms.Button
+    Friend WithEvents CancelBton As System.Windows.Forms.Button
+    Friend WithEvents OptFill As System.Windows.Forms.CheckBox
+    Friend WithEvents OptPadText As System.Windows.Forms.CheckBox
+    Friend WithEvents OptToolTips As System.Windows.Forms.CheckBox
+    Friend WithEvents OptDieOrigin As System.Windows.Forms.CheckBox
+    Friend WithEvents OptAttach As System.Windows.Forms.CheckBox
+    Friend WithEvents OptWires As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TbWires As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbDieAttachPad As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbDieOnly As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoDieOnly As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TbDieOriginCenter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoDieOriginCenter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TbToolTips As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoToolTips As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoOpenProject As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSaveProjectAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSaveProject As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSaveDefaults As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FL1 As System.Windows.Forms.Label
+    Friend WithEvents DoLoadDefaults As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSavePinList As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoSaveLIQ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TbMove As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbMove2Tier As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbTier1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbTier2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbTier3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbTier4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbDie2Excel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbSelected As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoDefaults As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoPadProp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainTools As System.Windows.Forms.ToolStrip
+    Friend WithEvents MTbNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbOpen As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MTbRuler As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TbEscape As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoProjectProp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoAbout As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Cmd As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MTbDefaultProp As System.Windows.Forms.ToolStripButton
+End Class

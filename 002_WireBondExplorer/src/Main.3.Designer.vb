@@ -1,0 +1,52 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MTbDieProp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbTierProp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbCBPProp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbDieAttach As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbTierAssignment As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbFanout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoSavePinList1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSavePinList2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSavePinList3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSavePinList4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TbDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MTbRun As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MTbStop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MTbSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DoLoadLIQ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSaveWirelist As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageLicenseToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoExport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDieExportToExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDieExportToWord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DoImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDieImportFromExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDieImportFromWord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSBPExportToExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSBPExportSBPsToWord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSBPImportFromExcel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoSBPImportFromWord As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TTip As System.Windows.Forms.ToolTip
+    Friend WithEvents DoView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoMouseWheel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TbMouseWheel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Log As System.Windows.Forms.ComboBox
+    Friend WithEvents PDoc1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents DoPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PDoc0 As System.Windows.Forms.PrintDialog
+    Friend WithEvents DoPageSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PSetup As System.Windows.Forms.PageSetupDialog
+    Friend WithEvents DoViewEditAFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents T As System.Windows.Forms.Label
+    Friend WithEvents ToPrinterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToFileAndViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DoDie2Excel1 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,56 @@
+Partial Class TierProp
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents T2Guide As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents T3MaxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents T3MaxLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents T3P2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents T3W2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Panel25 As System.Windows.Forms.Panel
+    Friend WithEvents T3W2W As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents T3WW As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel26 As System.Windows.Forms.Panel
+    Friend WithEvents T3Height As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents T3Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Panel27 As System.Windows.Forms.Panel
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents T3RoundCap As System.Windows.Forms.RadioButton
+    Friend WithEvents T3FlatCap As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel28 As System.Windows.Forms.Panel
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents T3Angle As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Ortho As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel29 As System.Windows.Forms.Panel
+    Friend WithEvents T3Distance As System.Windows.Forms.TextBox
+    Friend WithEvents T3Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel30 As System.Windows.Forms.Panel
+    Friend WithEvents T3Signal As System.Windows.Forms.RadioButton
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents T3Ground As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Power As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel31 As System.Windows.Forms.Panel
+    Friend WithEvents T3Bulge As System.Windows.Forms.TextBox
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents T3Arc As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Flat As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel32 As System.Windows.Forms.Panel
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents T3Ring As System.Windows.Forms.RadioButton
+    Friend WithEvents T3Guide As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel33 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel34 As System.Windows.Forms.Panel
+End Class

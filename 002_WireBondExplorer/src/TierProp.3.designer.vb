@@ -1,0 +1,54 @@
+Partial Class TierProp
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents T4MaxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents T4MaxLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Panel35 As System.Windows.Forms.Panel
+    Friend WithEvents T4P2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents T4W2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Panel36 As System.Windows.Forms.Panel
+    Friend WithEvents T4W2W As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents T4WW As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel37 As System.Windows.Forms.Panel
+    Friend WithEvents T4Height As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents T4Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Panel38 As System.Windows.Forms.Panel
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents T4RoundCap As System.Windows.Forms.RadioButton
+    Friend WithEvents T4FlatCap As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel39 As System.Windows.Forms.Panel
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents T4Angle As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Ortho As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel40 As System.Windows.Forms.Panel
+    Friend WithEvents T4Distance As System.Windows.Forms.TextBox
+    Friend WithEvents T4Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel41 As System.Windows.Forms.Panel
+    Friend WithEvents T4Signal As System.Windows.Forms.RadioButton
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents T4Ground As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Power As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel42 As System.Windows.Forms.Panel
+    Friend WithEvents T4Bulge As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents T4Arc As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Flat As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel43 As System.Windows.Forms.Panel
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents T4Ring As System.Windows.Forms.RadioButton
+    Friend WithEvents T4Guide As System.Windows.Forms.RadioButton
+    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
+    Friend WithEvents OK_Button As System.Windows.Forms.Button
+    Friend WithEvents Apply_Button As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents T1Distance As System.Windows.Forms.TextBox
+End Class

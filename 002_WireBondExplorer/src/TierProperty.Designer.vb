@@ -1,0 +1,57 @@
+Partial Class TierProp
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TierTabs As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel11 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents T2MaxAngle As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents T2MaxLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents T2P2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents T2W2P As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents T2W2W As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents T2WW As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents T2Height As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents T2Width As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Panel16 As System.Windows.Forms.Panel
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents T2RoundCap As System.Windows.Forms.RadioButton
+    Friend WithEvents T2FlatCap As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents T2Angle As System.Windows.Forms.RadioButton
+    Friend WithEvents T2Ortho As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel18 As System.Windows.Forms.Panel
+    Friend WithEvents T2Distance As System.Windows.Forms.TextBox
+    Friend WithEvents T2Enabled As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents T2Signal As System.Windows.Forms.RadioButton
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents T2Ground As System.Windows.Forms.RadioButton
+    Friend WithEvents T2Power As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel20 As System.Windows.Forms.Panel
+    Friend WithEvents T2Bulge As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents T2Arc As System.Windows.Forms.RadioButton
+    Friend WithEvents T2Flat As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel21 As System.Windows.Forms.Panel
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents T2Ring As System.Windows.Forms.RadioButton
+End Class
