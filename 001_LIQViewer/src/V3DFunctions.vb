@@ -387,7 +387,7 @@ Public Class V3DFunctions
             Case "3DRESET"
                 WBSUVisible()
                 ResetVals()
-                WBSU.UpdateLables()
+                WBSU.UpdateLables(False)
                 WBSU.LoadFormData()
                 ForceUpdate = True
                 Return True

@@ -1140,7 +1140,7 @@ Skip:
 
 		Y = Year(Tm)
 		G = Month(Tm)
-		D = Day(Tm)
+		D = DateAndTime.Day(Tm)
 
 		J = Hour(Tm)
 		M = Minute(Tm)

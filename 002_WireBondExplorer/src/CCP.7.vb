@@ -127,7 +127,7 @@ ErrorHandler:
         If Tier = -1 Then Return False
         ' Only the first character of the option is compared, after upper-casing. "F", "f" and
         ' "Flatten" all select Flat. An empty option matches no letter and fails.
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "F" Then
             ' UCaseChar is reused to hold the full option name, and that name is what gets logged.
             ' For example, "DefaultSBPEndCap 1 f" logs "DefaultSBPEndCap=1 Flat".
@@ -195,7 +195,7 @@ ErrorHandler:
 
         Tier = SelTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "F" Then
             UCaseChar = "Flat"
             Select Case Tier
@@ -439,7 +439,7 @@ ErrorHandler:
         If Tier = -1 Then Return False
         ' As with the other option commands, only the first letter counts, so "Ortho", "o" and
         ' "Other" all select Ortho.
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "O" Then
             UCaseChar = "Ortho"
             Select Case Tier
@@ -497,7 +497,7 @@ ErrorHandler:
 
         Tier = SelTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "O" Then
             UCaseChar = "Ortho"
             Select Case Tier
@@ -566,7 +566,7 @@ ErrorHandler:
         If Tier = -1 Then Return False
         ' For example, "DefaultTierType 2 signal" sets Defaults.T2Signal and logs
         ' "DefaultTierType=2 Signal".
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "P" Then
             UCaseChar = "Power"
             Select Case Tier
@@ -648,7 +648,7 @@ ErrorHandler:
 
         Tier = SelTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "P" Then
             UCaseChar = "Power"
             Select Case Tier
@@ -804,7 +804,7 @@ ErrorHandler:
 
         Tier = SelDefTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "R" Then
             UCaseChar = "Ring"
             Select Case Tier
@@ -868,7 +868,7 @@ ErrorHandler:
 
         Tier = SelTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "R" Then
             UCaseChar = "Ring"
             Select Case Tier
@@ -927,7 +927,7 @@ ErrorHandler:
 
         Tier = SelDefTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "F" Then
             UCaseChar = "Flat"
             Select Case Tier
@@ -986,7 +986,7 @@ ErrorHandler:
 
         Tier = SelTiersTab()
         If Tier = -1 Then Return False
-        UCaseChar = UCase(LeftStr(Params.Lst.Item(1), 1))
+        UCaseChar = UCase(LeftStr(Params.Lst(1), 1))
         If UCaseChar = "F" Then
             UCaseChar = "Flat"
             Select Case Tier

@@ -1,6 +1,8 @@
 Partial Public Class TierProp
     Inherits System.Windows.Forms.Form
 
+    Private components As System.ComponentModel.IContainer
+    Dim InValue As String = ""
     Friend WithEvents T1Enabled As System.Windows.Forms.CheckBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents T1Signal As System.Windows.Forms.RadioButton

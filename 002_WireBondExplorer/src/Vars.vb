@@ -497,6 +497,9 @@ Module Vars
     Public Ctrl, Shift, Alt As Boolean
     Public Key As Char
     Public ZoomState As Integer
+    Public Enum Tools
+        Pan = 0
+    End Enum
     Public LastZoomState As Integer
     Public Measure As Boolean
     Public Snap As Boolean
@@ -542,6 +545,11 @@ Module Vars
     ''' Values run 0 to 3, where 3 stands for 1 and 2 together, meaning both reports.
     ''' </summary>
     Public PrintMode As Integer     '0=none set 1=Dialogreport 2=DataGridReport 3=Both
+    Public Enum PrintTypeOPTN
+        PRINTER_ = 0
+        FILE_ = 1
+        FILE_AND_VIEW = 2
+    End Enum
     Public NoWires As Boolean      'Can't Make Report if no Wires
     Public PrintFlag As Boolean
     Public PrintErr As Boolean
