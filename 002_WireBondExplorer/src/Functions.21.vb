@@ -482,7 +482,7 @@ Partial Module Functions
             If I < 0 Then T = ""
             T = LeftStr(T, Len(T) - 1)
             For I = Len(T) To 1 Step -1
-                If Mid(T, I, 1) = "\" Then
+                If Mid(T, I, 1) = "\" Or Mid(T, I, 1) = "/" Then
                     T = RightStr(T, Len(T) - I)
                     Exit For
                 End If
@@ -502,7 +502,7 @@ Partial Module Functions
         Else
             T = S
             For I As Integer = Len(T) To 1 Step -1
-                If Mid(T, I, 1) = "\" Then
+                If Mid(T, I, 1) = "\" Or Mid(T, I, 1) = "/" Then
                     T = RightStr(T, Len(T) - I)
                     Exit For
                 End If
@@ -521,7 +521,7 @@ Partial Module Functions
         Else
             T = S
             For I = Len(T) To 0 Step -1
-                If RightStr(T, 1) = "\" Then Exit For
+                If RightStr(T, 1) = "\" Or RightStr(T, 1) = "/" Then Exit For
                 T = LeftStr(T, Len(T) - 1)
             Next
             If I < 0 Then T = ""
@@ -537,7 +537,7 @@ Partial Module Functions
     End Function
 
     Public Function StripFiln(ByVal filn As String) As String
-        Return LeftStr(filn, InStrRev(filn, "\"))
+        Return LeftStr(filn, Math.Max(InStrRev(filn, "\"), InStrRev(filn, "/")))
     End Function
 
     ''' <summary>

@@ -91,5 +91,5 @@ Partial Public Class Main
     ''' AddHandler. It is Nothing until something assigns it, so any use before that assignment
     ''' fails.
     ''' </summary>
-    Public VLIQ As LIQViewer.ViewLIQ
+    Public VLIQ As LIQViewer.ViewLIQ = LIQViewer.Vars.VLIQ
 End Class

@@ -557,7 +557,7 @@ Module Vars
     Public MaxTier As Integer       'The maximum Tier Number
     Public MaxTierD As Single       'Distance from center to curent tier
 
-    Public TierR() As Single    'Distance from the CBP to the Center
+    Public TierR(3) As Single    'Distance from the CBP to the Center
 
     Public AutoFind As Boolean      'Set the true if Going into Autofind mode
     Public AutoFindApply As Boolean 'Set to True if Moving a factor to minimize crossovers
@@ -612,7 +612,7 @@ Module Vars
 
     'Last Days on Wait from Check Access
     Public LastWaitTime As String
-    Public FKeys() As String
+    Public FKeys(11) As String
 
     Public LogAsComment As Boolean
 
