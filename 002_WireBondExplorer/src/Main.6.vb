@@ -423,7 +423,7 @@ Partial Public Class Main
                 LogCmd = True
                 ' The tier index is zero-based, so button 1 passes 0, while the log entry below
                 ' records the one-based number.
-                Slide2Tier(SelectList(J).Indx, 0, Pad(SelectList(J).Indx).cbp.Edge)
+                Slide2Tier(SelectList(J).Indx, 0, Pad(SelectList(J).Indx).sbp.Edge)
             End If
         Next
         SaveToLog("MoveToTier=1")
@@ -435,7 +435,7 @@ Partial Public Class Main
         LogCmd = False
         For J = 0 To UBound(SelectList) - 1
             If SelectList(J).Type = "S" Then        'Pad selected
-                Slide2Tier(SelectList(J).Indx, 1, Pad(SelectList(J).Indx).cbp.Edge)
+                Slide2Tier(SelectList(J).Indx, 1, Pad(SelectList(J).Indx).sbp.Edge)
                 LogCmd = True
             End If
         Next
@@ -448,7 +448,7 @@ Partial Public Class Main
         LogCmd = False
         For J = 0 To UBound(SelectList) - 1
             If SelectList(J).Type = "S" Then        'Pad selected
-                Slide2Tier(SelectList(J).Indx, 2, Pad(SelectList(J).Indx).cbp.Edge)
+                Slide2Tier(SelectList(J).Indx, 2, Pad(SelectList(J).Indx).sbp.Edge)
                 LogCmd = True
             End If
         Next
@@ -461,7 +461,7 @@ Partial Public Class Main
         LogCmd = False
         For J = 0 To UBound(SelectList) - 1
             If SelectList(J).Type = "S" Then        'Pad selected
-                Slide2Tier(SelectList(J).Indx, 3, Pad(SelectList(J).Indx).cbp.Edge)
+                Slide2Tier(SelectList(J).Indx, 3, Pad(SelectList(J).Indx).sbp.Edge)
                 LogCmd = True
             End If
         Next

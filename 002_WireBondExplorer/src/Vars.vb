@@ -454,29 +454,29 @@ Module Vars
     ''' </summary>
     Public myGraphics As Graphics
 
-    Public bluePen As Pen
-    Public blackPen As Pen
-    Public greenPen As Pen
-    Public yellowPen As Pen
-    Public whitePen As Pen
-    Public redPen As Pen
-    Public cyanPen As Pen
-    Public grayPen As Pen
+    Public bluePen As New Pen(Color.Blue)
+    Public blackPen As New Pen(Color.Black)
+    Public greenPen As New Pen(Color.Green)
+    Public yellowPen As New Pen(Color.Yellow)
+    Public whitePen As New Pen(Color.White)
+    Public redPen As New Pen(Color.Red)
+    Public cyanPen As New Pen(Color.Cyan)
+    Public grayPen As New Pen(Color.Gray)
 
-    Public blueBrush As SolidBrush
-    Public blackBrush As SolidBrush
-    Public greenBrush As SolidBrush
-    Public yellowBrush As SolidBrush
-    Public whiteBrush As SolidBrush
-    Public redBrush As SolidBrush
-    Public cyanBrush As SolidBrush
-    Public grayBrush As SolidBrush
+    Public blueBrush As New SolidBrush(Color.Blue)
+    Public blackBrush As New SolidBrush(Color.Black)
+    Public greenBrush As New SolidBrush(Color.Green)
+    Public yellowBrush As New SolidBrush(Color.Yellow)
+    Public whiteBrush As New SolidBrush(Color.White)
+    Public redBrush As New SolidBrush(Color.Red)
+    Public cyanBrush As New SolidBrush(Color.Cyan)
+    Public grayBrush As New SolidBrush(Color.Gray)
 
 #End Region
 
 #Region " Pad View Variables "
 
-    Public Pts() As PointF
+    Public Pts(3) As PointF
     ''' <summary>
     ''' All six are Single, as in every comma list in this region.
     ''' </summary>
@@ -489,7 +489,7 @@ Module Vars
     Public Pb As Point
     Public Pc As Point
     Public Pd As Point
-    Public DPoints() As Point    ' Outline of Die for DieMove
+    Public DPoints(3) As Point    ' Outline of Die for DieMove
 
     ''' <summary>
     ''' All three are Boolean.
