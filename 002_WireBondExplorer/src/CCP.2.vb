@@ -16,8 +16,8 @@ Partial Module CCP
             Return True
         End If
         ' A name without a backslash is placed under WorkPath. Path keeps its trailing backslash.
-        I = 0 : I = InStrRev(Params.Tail, "\")
-        If I = 0 Then Params.Tail = WorkPath & Params.Tail : I = InStrRev(Params.Tail, "\")
+        I = 0 : I = InStrRev(Replace(Params.Tail, "/", "\"), "\")
+        If I = 0 Then Params.Tail = WorkPath & Params.Tail : I = InStrRev(Replace(Params.Tail, "/", "\"), "\")
         Path = Mid(Params.Tail, 1, I)
         ' Only the folder has to exist. The file name itself is not checked.
         If Directory.Exists(Path) = True Then
@@ -231,7 +231,7 @@ nx0:
         ' A name that does not exist as given is tried in the project folder, then the application
         ' folder. Names containing a backslash are not searched.
         If File.Exists(Filn) = False Then
-            J = InStr(Filn, "\")
+            J = InStr(Replace(Filn, "/", "\"), "\")
             If J = 0 Then
                 Filn = GetPath(CurrentProject) & Params.Tail
                 If File.Exists(Filn) = True Then GoTo nx0
@@ -422,7 +422,7 @@ nx0:
         If CurrentProject = "" Then Return False
         If UBound(Pad) = 0 Then Return False
         If File.Exists(Filn) = False Then
-            J = InStr(Filn, "\")
+            J = InStr(Replace(Filn, "/", "\"), "\")
             If J = 0 Then
                 Filn = GetPath(CurrentProject) & Params.Tail
                 If File.Exists(Filn) = True Then GoTo nx0
@@ -454,7 +454,7 @@ nx0:
         If CurrentProject = "" Then Return False
         If UBound(Pad) = 0 Then Return False
         If File.Exists(Filn) = False Then
-            J = InStr(Filn, "\")
+            J = InStr(Replace(Filn, "/", "\"), "\")
             If J = 0 Then
                 Filn = GetPath(CurrentProject) & Params.Tail
                 If File.Exists(Filn) = True Then GoTo nx0
@@ -482,7 +482,7 @@ nx0:
         If CurrentProject = "" Then Return False
         If UBound(Pad) = 0 Then Return False
         If File.Exists(Filn) = False Then
-            J = InStr(Filn, "\")
+            J = InStr(Replace(Filn, "/", "\"), "\")
             If J = 0 Then
                 Filn = GetPath(CurrentProject) & Params.Tail
                 If File.Exists(Filn) = True Then GoTo nx0

@@ -28,7 +28,7 @@ Partial Module CCP
         ' "abc.pinlist"; a dialog result always holds a backslash and is left as it is.
         i = InStr(FILE_NAME, ".")
         If i = 0 Then FILE_NAME = FILE_NAME & ".pinlist"
-        i = InStr(FILE_NAME, "\")
+        i = InStr(Replace(FILE_NAME, "/", "\"), "\")
         If i = 0 Then FILE_NAME = GetPath(CurrentProject) & FILE_NAME
         'load data
         If System.IO.File.Exists(FILE_NAME) = True Then
@@ -110,7 +110,7 @@ BadLoadDefault:
         Else
             ' A name with no backslash is read from the project folder. No extension is added when
             ' loading.
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             If i = 0 Then
                 FILE_NAME = GetPath(CurrentProject) & Params.val
             Else
@@ -185,7 +185,7 @@ BadSaveDefault:
         If Params.val = "" Then
             FILE_NAME = App_Path() & "Default.def"
         Else
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             If i = 0 Then
                 FILE_NAME = GetPath(CurrentProject) & Params.val
             Else
@@ -272,7 +272,7 @@ BadDefault:
         If Params.val = "1" Or Params.val = "2" Or Params.val = "3" Or Params.val = "4" Then
             FILE_NAME = Project.Projects(CVI(Params.val) - 1).Path
         Else
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             ' A bare name or an empty parameter opens the dialog with that name filled in.
             If i = 0 Or Params.val = "" Then
                 With Main.Fopen
@@ -308,7 +308,7 @@ BadLoadProject:
             Main.FileSaveProject()
             Return True
         End If
-        i = InStr(Params.val, "\")
+        i = InStr(Replace(Params.val, "/", "\"), "\")
         If i = 0 Then
             FILE_NAME = GetPath(CurrentProject) & Params.val
         Else
@@ -375,7 +375,7 @@ BadSaveProject:
                         GoTo badSave
                     End If
             End Select
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             If i = 0 Then
                 FILE_NAME = GetPath(CurrentProject) & Params.val
             Else
@@ -403,7 +403,7 @@ badSave:
         cmdstr = ""
         ' No error handler here: a failure goes up to the caller instead of returning False. N is
         ' the module-level field.
-        N = InStr(Params.val, "\")
+        N = InStr(Replace(Params.val, "/", "\"), "\")
         If N = 0 Then
             FILE_NAME = GetPath(CurrentProject) & Params.val
         Else
@@ -449,7 +449,7 @@ BadPrint:
             Return True
         Else
             FILE_NAME = Params.val
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             If i = 0 Then
                 FILE_NAME = GetPath(CurrentProject) & Params.val
             Else
@@ -478,7 +478,7 @@ BadSaveWireList:
         Dim u As Boolean = LogCmd
         ' A file name is required; there is no dialog.
         If Params.val = "" Then Return False
-        i = InStr(Params.val, "\")
+        i = InStr(Replace(Params.val, "/", "\"), "\")
         If i = 0 Then
             If CurrentProject = "" Then
                 ' With no project loaded, a bare name is read from the application folder.
@@ -527,7 +527,7 @@ bad:
             Return True
         Else
             FILE_NAME = Params.val
-            i = InStr(Params.val, "\")
+            i = InStr(Replace(Params.val, "/", "\"), "\")
             If i = 0 Then
                 FILE_NAME = GetPath(CurrentProject) & Params.val
             Else

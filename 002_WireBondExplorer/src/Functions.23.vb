@@ -282,7 +282,7 @@ L1:
                 End If
                 s = s & TmpS
 
-                If Project.Tiers(Pad(i).sbp.Tier).Shape Then
+                If Pad(i).cbp.Rect Then
                     s = s & "Rect   "
                 Else
                     s = s & "Oval   "

@@ -195,7 +195,7 @@ Partial Module Functions
         Dim Y As Single
         Dim L As String
         Dim Ds As New StreamWriter(filn)
-        SaveToLog("SavePinlist=" & Dn & " " & filn)
+        SaveToLog("SavePinlist=" & Dn + 1 & " " & filn)
         Ds.WriteLine("File Path: " & filn)
         Ds.WriteLine("Created: " & Format(Now, "Short Date") & " " & Format(Now, "Long Time"))
         Ds.WriteLine("")

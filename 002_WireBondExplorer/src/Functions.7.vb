@@ -492,8 +492,8 @@ Partial Module Functions
 
         ' One header block is written per die, again excluding the last element.
         For mi = 0 To UBound(Project.Die) - 1
-            dc = CSng(Project.Die(Pad(mi).cbp.dieID).H / 2)
-            ec = CSng(Project.Die(Pad(mi).cbp.dieID).W / 2)
+            dc = CSng(Project.Die(mi).H / 2)
+            ec = CSng(Project.Die(mi).W / 2)
 
             objWriter.WriteLine("LIQ_PART_NAME " & Project.Die(mi).Part)
             objWriter.WriteLine("LIQ_COMPONENT " & Project.Die(mi).Component)

@@ -8,7 +8,7 @@ Public Class Sel
     Private Sub Sel_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' If the dialog closed without Cancel setting FanoutClosedLogged, a SelectCancel is logged
         ' here.
-        If FanoutClosedLogged = False Then
+        If SelectClosedLogged = False Then
             LogCmd = True
             SaveToLog("SelectCancel")
             SelectClosedLogged = False

@@ -29,7 +29,7 @@ Public Class Stitches
         If Not StitchClosedLogged Then
             LogCmd = True
             SaveToLog("StitchCancel")
-            AttachCloseLogged = False
+            StitchClosedLogged = False
         End If
         ClearCmdLine()
     End Sub
@@ -373,7 +373,7 @@ Public Class Stitches
         tx = 0
         ty = 0
         ln = ""
-        i2 = InStr(filn, "\")
+        i2 = InStr(Replace(filn, "/", "\"), "\")
         ' A name without "\" is taken as relative to WorkPath.
         If i2 = 0 Then filn = WorkPath & filn
         If Not IO.File.Exists(filn) Then Exit Sub
