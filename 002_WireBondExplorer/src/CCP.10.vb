@@ -673,7 +673,7 @@ Err:
         End If
         ' A name without "\" is looked up in the current project's folder.
         N = InStr(FILE_NAME, "\")
-        If N = 0 Then
+        If N = 0 And LeftStr(FILE_NAME, 1) <> "/" Then
             FILE_NAME = GetPath(CurrentProject) & FILE_NAME                   'Use current project path
         End If
         If File.Exists(FILE_NAME) Then

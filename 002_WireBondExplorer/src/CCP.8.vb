@@ -192,7 +192,7 @@ err_:
         If Not ShowPadProp() Then Return False
 
         PadProp.StitchApplyBtonClick()
-
+        Return True
 err_:
     End Function
 

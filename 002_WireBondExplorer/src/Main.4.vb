@@ -110,7 +110,7 @@ Partial Public Class Main
 
         ' The whole argument tail is treated as one path. Only a .KMD or .LIQ ending is
         ' recognised, in any case.
-        Dim Tail As String = Command()
+        Dim Tail As String = Replace(Command(), """", "")
         TailRun = ""
         TailLong = ""
         TailShort = ""
