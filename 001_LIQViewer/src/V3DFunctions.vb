@@ -368,6 +368,7 @@ Public Class V3DFunctions
             Case "3DLOAD"
                 ' A missing file returns False and leaves the current settings and ForceUpdate
                 ' untouched.
+                Val = Trim(Mid(kmd, InStr(kmd, "=") + 1))
                 If System.IO.File.Exists(Val) Then
                     WBSUVisible()
                     LoadWBSU(Val)
@@ -380,7 +381,7 @@ Public Class V3DFunctions
 
             Case "3DSAVE"
                 WBSUVisible()
-                WBSU.SaveWBSU(Val)
+                WBSU.SaveWBSU(Trim(Mid(kmd, InStr(kmd, "=") + 1)))
                 ForceUpdate = True
                 Return True
 

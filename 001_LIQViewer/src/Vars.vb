@@ -338,7 +338,7 @@ Module Vars
 		Else
 			Fn = S
 			For I = Len(Fn) To 1 Step -1
-				If Mid(Fn, I, 1) = "\" Then
+				If Mid(Fn, I, 1) = "\" Or Mid(Fn, I, 1) = "/" Then
 					Fn = RightStr(Fn, Len(Fn) - I)
 					Exit For
 				End If

@@ -377,7 +377,7 @@ Partial Public Class WBSetup
     Sub SaveWBSU(ByVal FP As String)
         Dim FN, UFN As String
         Dim f As Integer = 0
-        f = InStr(FP, "\")
+        f = InStr(Replace(FP, "/", "\"), "\")
         ' A bare file name with no backslash is taken as relative to WorkPath.
         If f = 0 Then FP = WorkPath & FP
         ' Pulls the current control state into the module fields, so the file always matches what
