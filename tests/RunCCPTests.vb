@@ -8,6 +8,7 @@ Public Class RunCCPTests
     ' the main form, so only that state is checked where the handler goes on to draw.
     <Fact>
     Public Sub ParsesKeywordArgumentsAndCoordinates()
+        Program.Start()
         WireBondExplorer.CCP.LogCmd = False
         ' "Name=value" and "Name value", any case; no argument gives an empty val.
         Assert.True(WireBondExplorer.CCP.RunCCP("Wait=False"))
@@ -53,6 +54,7 @@ Public Class RunCCPTests
     ' display for Application.DoEvents: run under xvfb-run.
     <Fact>
     Public Sub RunsKmdScriptThroughCCPRun()
+        Program.Start()
         Dim Filn As String = IO.Path.Combine(IO.Path.GetTempPath(), "RunCCPTests.kmd")
         IO.File.WriteAllLines(Filn, {"* RunCCPTests", "Wait=False", "", "wait 9", "NoSuchCommand 1", "Wait Y"})
         ReDim WireBondExplorer.CCP.CmdList(0)
