@@ -9,7 +9,7 @@ OUT=tests/bin/Release
 xvfb-run -a -s "-screen 0 1280x1024x24 +extension GLX" \
   mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none 2>&1 | tee /tmp/xunit.out
 RC=$?
-LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" /tmp/xunit.out | tail -1)
+LINE=$(grep -aE "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" /tmp/xunit.out | tail -1)
 TOTAL=$(echo "$LINE" | sed -E 's/.*Total: ([0-9]+).*/\1/')
 ERRS=$(echo "$LINE" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
 FAILED=$(echo "$LINE" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
