@@ -1,0 +1,54 @@
+Imports WireBondExplorer
+Imports WireBondExplorer.Vars
+
+''' <summary>The main window's drawing and the editing rules, on the two-die pin lists in data/.</summary>
+Public Class DrawingTests
+
+    Private Shared Sub LoadTwoDies()
+        Program.Start()
+        WireBondExplorer.My.MyProject.Forms.Main.FileNew(False)
+        Dim Data As String = IO.Path.GetFullPath(Functions.App_Path() & "../../data/")
+        Assert.True(CCP.RunCCP("LoadPinlist=" & Data & "dieA.pinlist"))
+        Assert.True(CCP.RunCCP("LoadPinlist=" & Data & "dieB.pinlist"))
+        Assert.Equal(6, UBound(Pad))
+    End Sub
+
+    Private Shared Function PadOf(ByVal Pin As String) As Integer
+        For i As Integer = 0 To UBound(Pad) - 1
+            If Pad(i).cbp.Pin = Pin Then Return i
+        Next
+        Return -1
+    End Function
+
+    <Fact>
+    Public Sub RefreshAllDrawsPadsAndFillsSelectList()
+        LoadTwoDies()
+        Assert.True(CCP.RunCCP("SelectCBP=1 2a"))
+        Functions.RefreshAll()
+        Assert.Equal(2, UBound(SelectList))
+        For i As Integer = 0 To UBound(Pad) - 1
+            Assert.True(Pad(i).cbp.CX <> 0 Or Pad(i).cbp.CY <> 0)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesSelectedChipPads()
+        LoadTwoDies()
+        Assert.True(CCP.RunCCP("SelectCBP=3"))
+        Assert.True(CCP.RunCCP("DeleteSelected"))
+        Assert.Equal(5, UBound(Pad))
+        Assert.Equal(-1, PadOf("3"))
+    End Sub
+
+    <Fact>
+    Public Sub MoveShiftsSelectedChipPads()
+        LoadTwoDies()
+        Dim N As Integer = PadOf("2")
+        Dim X As Single = Pad(N).cbp.X, Y As Single = Pad(N).cbp.Y
+        Assert.True(CCP.RunCCP("SelectCBP=2"))
+        Assert.True(CCP.RunCCP("Move=(0.100:-0.050)"))
+        Assert.Equal(X + 100, Pad(N).cbp.X)
+        Assert.Equal(Y - 50, Pad(N).cbp.Y)
+    End Sub
+
+End Class
