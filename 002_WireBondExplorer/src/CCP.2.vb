@@ -186,9 +186,9 @@ nx0:
         Dim F As String = GetFiln(Params.Tail)
         ' Only the file name part is kept, so any folder in the argument is ignored. The file is
         ' looked up under PDF relative to the current directory.
-        F = ".\PDF\" & F
+        F = "./PDF/" & F
         If File.Exists(F) = False Then Return False
-        Process.Start(F)
+        Process.Start("xdg-open", """" & F & """")
         LogCmd = True
         Call SaveToLog("ViewPDF=" & GetFiln(F))
         Return True
@@ -200,14 +200,14 @@ nx0:
     Private Function CCPViewKMD() As Boolean
         Dim F As String = GetFiln(Params.Tail)
         Dim PI As ProcessStartInfo
-        F = ".\KMD\" & F
+        F = "./KMD/" & F
         If File.Exists(F) = False Then Return False
         ' The configured Word program is used if it exists. Otherwise the file opens with its
         ' associated program.
         If File.Exists(XPath.WordPath) = True Then
             PI = New ProcessStartInfo
             PI.FileName = XPath.WordPath
-            PI.Arguments = F
+            PI.Arguments = """" & F & """"
             Process.Start(PI)
         Else
             Process.Start(F)

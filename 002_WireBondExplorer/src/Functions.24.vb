@@ -399,7 +399,7 @@ Fail:
             .Title = "View PDF File"
             .InitialDirectory = App_Path() & "PDF\"
             If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return False
-            Process.Start(.FileName)
+            Process.Start("xdg-open", """" & .FileName & """")
             LogCmd = True : SaveToLog("ViewPDF=" & GetFiln(.FileName))
             Return True
         End With
@@ -418,7 +418,7 @@ Fail:
             ' .\KMD\, which is resolved relative to the current directory. Otherwise the file
             ' opens with its associated program.
             If IO.File.Exists(Xpath.WordPath) Then
-                kmd = ".\KMD\" & GetFiln(.FileName)
+                kmd = """./KMD/" & GetFiln(.FileName) & """"
                 PSI = New ProcessStartInfo
                 PSI.FileName = Xpath.WordPath
                 PSI.Arguments = kmd

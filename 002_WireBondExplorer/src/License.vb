@@ -72,10 +72,10 @@ Public Class License
                 mail.From = New MailAddress(Email2.Text)
             End If
             mail.Body = body
-            Dim smtp As New SmtpClient("smtp.1and1.com")
+            Dim smtp As New SmtpClient(My.Settings.SmtpHost)
             smtp.EnableSsl = True
             smtp.Credentials = New System.Net.NetworkCredential("licensing@vendor.example", "<SMTP_PASSWORD>")
-            smtp.Port = 587
+            smtp.Port = My.Settings.SmtpPort
             ' The wait cursor covers the blocking Send. It is reset after the Try, so both
             ' outcomes restore it.
             Me.Cursor = Cursors.WaitCursor

@@ -42,6 +42,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("smtp.1and1.com")> _
+        Public ReadOnly Property SmtpHost() As String
+            Get
+                Return CType(Me("SmtpHost"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("587")> _
+        Public ReadOnly Property SmtpPort() As Integer
+            Get
+                Return CType(Me("SmtpPort"), Integer)
+            End Get
+        End Property
     End Class
 End Namespace
 
