@@ -5,6 +5,10 @@ set -o pipefail
 cd "$(dirname "$0")/.."
 export MONO_IOMAP=all
 dotnet build tests/Tests.vbproj -c Release -nologo -v q || exit 1
+# Stand-ins: Excel.exe, WinWord.exe and xdg-open on PATH; the SMTP stand-in and its certificate.
+dotnet build stubs/SmtpStandIn/SmtpStandIn.vbproj -c Release -nologo -v q || exit 1
+sh stubs/SmtpStandIn/cert.sh || exit 1
+export PATH="$PWD/stubs:$PATH"
 OUT=tests/bin/Release
 xvfb-run -a -s "-screen 0 1280x1024x24 +extension GLX" \
   mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none 2>&1 | tee /tmp/xunit.out

@@ -397,7 +397,7 @@ Fail:
             .FileName = "*.pdf"
             .Filter = "PDF|*.pdf"
             .Title = "View PDF File"
-            .InitialDirectory = App_Path() & "PDF\"
+            .InitialDirectory = App_Path() & "PDF/"
             If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return False
             Process.Start("xdg-open", """" & .FileName & """")
             LogCmd = True : SaveToLog("ViewPDF=" & GetFiln(.FileName))
