@@ -118,8 +118,8 @@ BadLoadDefault:
             End If
         End If
         If System.IO.File.Exists(FILE_NAME) = True Then
-            LoadDefFile(FILE_NAME)
             LoadDefaults()
+            LoadDefFile(FILE_NAME)
             'Slide2Tier for each pad in the project
             If UBound(Pad) > 0 Then
                 For j = 0 To UBound(Pad) - 1

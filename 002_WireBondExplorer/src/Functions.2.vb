@@ -182,7 +182,7 @@ ReadError:
         ' Trims back to the last "\", so "C:\a\b.liq" gives "C:\a\". A name with no "\" leaves Dir
         ' empty.
         Do
-            If Dir <> "" AndAlso RightStr(Dir, 1) <> "\" Then
+            If Dir <> "" AndAlso RightStr(Dir, 1) <> "\" AndAlso RightStr(Dir, 1) <> "/" Then
                 Dir = LeftStr(Dir, Len(Dir) - 1)
             Else
                 Exit Do

@@ -114,7 +114,7 @@ Partial Module Functions
         While objReader.Peek <> -1
             TmpStr = objReader.ReadLine
             If TmpStr = "" Then Continue While
-            If LeftStr(TmpStr, 1) = "*" Then Continue While
+            If LeftStr(TmpStr, 1) = "*" And UCase(LeftStr(TmpStr, 11)) <> "* BACK BIAS" Then Continue While
             TmpStr = UCase(TmpStr)
             SplitStr(TmpStr, " ")
             st1 = InStr(TmpStr, "[COMPONENT BOND PADS]")

@@ -388,7 +388,7 @@ Partial Public Class Main
             If .ShowDialog = Windows.Forms.DialogResult.Cancel Then Return ""
             ' The project path is set up only when loading into the first, empty die slot.
             If UBound(Project.Die) = 0 Then
-                CurrentProject = LeftStr(.FileName, Len(.FileName) - 3) & "prj"
+                CurrentProject = StripExt(.FileName) & "prj"
                 WorkPath = GetPath(CurrentProject)
             End If
             Project.Die(UBound(Project.Die)).PinList = .FileName   ' Project has not been defined at this point. Defines in ReadPinList

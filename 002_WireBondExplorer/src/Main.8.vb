@@ -58,7 +58,7 @@ Partial Public Class Main
             Functions.LoadDefaults()
             filePath = Functions.App_Path() & "Default.def"
             Functions.SaveDefaults(filePath)
-            filePath = Functions.App_Path() & "AsPacker.ini"
+            filePath = Functions.App_Path() & "WBE.ini"
             If File.Exists(filePath) Then Kill(filePath)
             With Me
                 ' 269 and 303 are half of the 539 by 607 size set below, which centres the form. A
@@ -215,7 +215,7 @@ Partial Public Class Main
         End If
         ' A path with no backslash gets one in front, so GetPath returns "\" and the folder falls
         ' back to Vars.WorkPath.
-        pos = InStr(Path, "\")
+        pos = InStr(Replace(Path, "/", "\"), "\")
         If pos = 0 Then
             Path = "\" & Path
         End If
