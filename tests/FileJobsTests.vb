@@ -262,6 +262,19 @@ Public Class FileJobsTests
     End Sub
 
     <Fact>
+    Public Sub CleanupDeletesOldLogsAndKeepsTheOpenOne()
+        TwoDies()
+        Dim Old As String = Functions.App_Path() & "01Jan20_0.Log"
+        File.WriteAllText(Old, "New" & vbCrLf)
+        Dim Open As String = CType(CCP.LogWriter.BaseStream, FileStream).Name
+        Reply("Yes")
+        M.DoCleanUpKmdFiles.PerformClick()
+        Assert.False(File.Exists(Old))
+        Assert.True(File.Exists(Open))
+        Assert.Equal("0", CCP.LogNumber)
+    End Sub
+
+    <Fact>
     Public Sub RestoreDeletesTheSettingsFile()
         TwoDies()
         Dim Ini As String = Functions.App_Path() & "WBE.ini"

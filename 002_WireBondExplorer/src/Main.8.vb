@@ -93,7 +93,7 @@ Partial Public Class Main
         Dim title As String
         Dim i As Integer
 
-        For Each logFile As String In Directory.GetFiles(Functions.App_Path(), "*.log")
+        For Each logFile As String In Directory.GetFiles(Functions.App_Path(), "*.Log")
             ' Logs that are in use are skipped, so they are neither counted in the prompt nor
             ' deleted.
             If Not Functions.FileInUse(logFile) Then
