@@ -1,5 +1,5 @@
 ' The File menu's jobs: each format through the program's own writer and reader, and the slips
-' mended on these paths. Two small pin lists (tests/data/filejobs) make the project; a modal
+' mended on these paths. Two small pin lists (tests/data) make the project; a modal
 ' dialog (file dialog or message box) is answered by a timer, as a user would.
 Imports System.IO
 Imports Xunit
@@ -60,8 +60,9 @@ Public Class FileJobsTests
         Program.Start()
         Answers.Clear()
         Tm.Stop()
+        If Directory.Exists(O) Then Directory.Delete(O, True)
         Directory.CreateDirectory(O)
-        Dim Data As String = Path.GetFullPath(Path.Combine(Functions.App_Path(), "../../data/filejobs/"))
+        Dim Data As String = Path.GetFullPath(Path.Combine(Functions.App_Path(), "../../data/"))
         File.Copy(Data & "dieA.pinlist", O & "dieA.pinlist", True)
         File.Copy(Data & "dieB.pinlist", O & "dieB.pinlist", True)
         CCP.LogCmd = False
