@@ -7,7 +7,7 @@ export MONO_IOMAP=all
 dotnet build tests/Tests.vbproj -c Release -nologo -v q || exit 1
 OUT=tests/bin/Release
 xvfb-run -a -s "-screen 0 1280x1024x24 +extension GLX" \
-  mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none 2>&1 | tee /tmp/xunit.out
+  mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none -noshadow 2>&1 | tee /tmp/xunit.out
 RC=$?
 LINE=$(grep -E "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" /tmp/xunit.out | tail -1)
 TOTAL=$(echo "$LINE" | sed -E 's/.*Total: ([0-9]+).*/\1/')
