@@ -84,9 +84,10 @@ Public Class ScriptingFolder
         End Get
     End Property
 
+    ' Symbolic links to folders are left out, so a walk meets each folder once and never loops.
     Public ReadOnly Property SubFolders As List(Of ScriptingFolder)
         Get
-            Return Info.GetDirectories().Select(Function(D) New ScriptingFolder(D)).ToList()
+            Return Info.GetDirectories().Where(Function(D) (D.Attributes And IO.FileAttributes.ReparsePoint) = 0).Select(Function(D) New ScriptingFolder(D)).ToList()
         End Get
     End Property
 End Class
