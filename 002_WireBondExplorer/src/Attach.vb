@@ -190,7 +190,7 @@ Public Class Attach
         ' Values are copied into Project.Attach before DrawAll so the redraw uses them; the log
         ' entry is written afterwards.
         UpdateValues()
-        DrawAll()
+        TakeSnapshot(True)
         LogCmd = True
         SaveToLog("AttachApply")
     End Sub
@@ -238,7 +238,7 @@ Public Class Attach
         ' Set before Me.Close so the Disposed handler does not also log AttachCancel.
         AttachCloseLogged = True
         UpdateValues()
-        DrawAll()
+        TakeSnapshot(True)
         Me.Close()
     End Sub
 

@@ -39,7 +39,7 @@ Partial Module CCP
             Case Else : Return False
         End Select
         LogCmd = True
-        Call SaveToLog("StitchAruoApply=" & V)
+        Call SaveToLog("StitchAutoApply=" & V)
         Return True
     End Function
     Private Function CCPLoadStitch() As Boolean

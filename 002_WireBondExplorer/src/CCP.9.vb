@@ -119,7 +119,7 @@ BadLoadDefault:
         End If
         If System.IO.File.Exists(FILE_NAME) = True Then
             LoadDefFile(FILE_NAME)
-            LoadDefaults()
+            UpdateTools()
             'Slide2Tier for each pad in the project
             If UBound(Pad) > 0 Then
                 For j = 0 To UBound(Pad) - 1

@@ -242,6 +242,7 @@ Partial Public Class Main
         LogCmd = True
         ' Tooltip changes take no snapshot.
         UpdateTools()
+        LoadToolTips()
     End Sub
 
     Private Sub TbToolTips_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TbToolTips.MouseDown
@@ -255,7 +256,6 @@ Partial Public Class Main
         Project.Options.DDToolTipsChange = True
         LogCmd = True
         UpdateTools()
-        ' LoadToolTips is called only from the toolbar button, not from the menu item.
         LoadToolTips()
     End Sub
 

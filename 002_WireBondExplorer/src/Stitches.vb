@@ -107,6 +107,7 @@ Public Class Stitches
     Public Sub ApplyBtonClick()
         Stitch = TmpStitch
         ReDim Preserve Stitch(UBound(TmpStitch))
+        TakeSnapshot(True)
         LogCmd = True
         SaveToLog("StitchApply")
     End Sub
@@ -118,6 +119,7 @@ Public Class Stitches
     Public Sub OKBtonClick()
         Stitch = TmpStitch
         ReDim Preserve Stitch(UBound(TmpStitch))
+        TakeSnapshot(True)
         LogCmd = True
         SaveToLog("StitchOK")
         StitchClosedLogged = True
@@ -220,6 +222,7 @@ Public Class Stitches
         If AutoApply.Checked Then
             Stitch = TmpStitch
             ReDim Preserve Stitch(UBound(TmpStitch))
+            TakeSnapshot(True)
             Main.Cmd.Focus()
             AddStitchBton.Focus()
         End If
@@ -237,6 +240,7 @@ Public Class Stitches
         If AutoApply.Checked Then
             Stitch = TmpStitch
             ReDim Preserve Stitch(UBound(TmpStitch))
+            TakeSnapshot(True)
             Main.Cmd.Focus()
             DeleteAllBton.Focus()
         End If
@@ -285,6 +289,7 @@ Public Class Stitches
         If AutoApply.Checked Then
             Stitch = TmpStitch
             ReDim Preserve Stitch(UBound(TmpStitch))
+            TakeSnapshot(True)
             Main.Cmd.Focus()
             DeleteSelectBton.Focus()
         End If
