@@ -12,7 +12,7 @@ export PATH="$PWD/stubs:$PATH"
 OUT=tests/bin/Release
 LOG=$(mktemp)
 xvfb-run -a -s "-screen 0 1280x1024x24 +extension GLX" \
-  mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none 2>&1 | tee "$LOG"
+  mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe "$OUT/Tests.dll" -parallel none -noshadow 2>&1 | tee "$LOG"
 RC=$?
 LINE=$(grep -aE "Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+" "$LOG" | tail -1)
 TOTAL=$(echo "$LINE" | sed -E 's/.*Total: ([0-9]+).*/\1/')
