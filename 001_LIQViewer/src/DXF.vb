@@ -1251,6 +1251,7 @@ Dont:
         Dim res As Boolean
         ' Wire(7) gives slots 0..7, enough for the highest index AddDXFPolyline reads (6).
         ReDim Wire(7)
+        If BW Is Nothing Then ReDim BW(0)
         For x = 0 To UBound(PadDat) - 1
             ' DieID 0 uses the base loop height and extension; other dies use the stack values.
             ' SaveWire runs only when BuildWire returns True.
@@ -1264,7 +1265,7 @@ Dont:
         Next
         For x = 0 To UBound(StitchDat) - 1
             res = BuildStitch(x, False, SUStackLoopHeight, SUStichExtension)
-            If res Then SaveWire(True, cYellow, "*WB*", DieDat(PadDat(x).DieID).Component, PadDat(x).PadNo, PadDat(x).PadType, PadDat(x).Net, obw)
+            If res Then SaveWire(True, cYellow, "*WB*", DieDat(StitchDat(x).SDieID).Component, StitchDat(x).SPad, StitchDat(x).SType, StitchDat(x).SNet, obw)
         Next
     End Sub
     ''' <summary>

@@ -532,7 +532,7 @@ Public Class V3DFunctions
 
             Case "WBSLEDEF"
                 WBSU.TTip.SetToolTip(WBSU.SLEDie, Tip)
-            Case "WBSLEEDGE"
+            Case "WBSLEEDG"
                 WBSU.TTip.SetToolTip(WBSU.SLEBD, Tip)
 
             Case "WBSLECUSTOM"

@@ -531,10 +531,9 @@ Module Vars
 
 					' Load SideBoard Pad Data
 				Case "SBP"
-					' Every pad sharing this EDWin is updated, not just the first one. CInt throws
-					' if field 15 is not numeric.
+					' Every pad with this name and part is updated, not just the first one.
 					For tmpI = 0 To UBound(PadDat) - 1
-						If PadDat(tmpI).EDWin = CInt(tmpS2(15)) Then
+						If PadDat(tmpI).PadNo = tmpS2(1) And PadDat(tmpI).Part = tmpS2(3) Then
 							With PadDat(tmpI)
 								.SBPX = CVD(tmpS2(4))
 								.SBPY = CVD(tmpS2(5))
@@ -554,9 +553,9 @@ Module Vars
 					Next tmpI
 
 				Case "WB"
-					' Only the first pad with this EDWin gets the bond positions.
+					' Only the first pad with this name and part gets the bond positions.
 					For tmpI = 0 To UBound(PadDat) - 1
-						If PadDat(tmpI).EDWin = CInt(tmpS2(14)) Then
+						If PadDat(tmpI).PadNo = tmpS2(1) And PadDat(tmpI).Part = tmpS2(2) Then
 							With PadDat(tmpI)
 								.PWBX = CVD(tmpS2(3))
 								.PWBY = CVD(tmpS2(4))

@@ -96,10 +96,10 @@ Partial Public Class WBSetup
             SUStackExtension = GetDefaultTo()
             StackExtensionChecked = "Die"
         End If
-        ' This option stores -1 as the extension and "-1" as its token, in place of a length.
+        ' This option stores -1 as the extension and "BDIE" as its token, in place of a length.
         If SLEBD.Checked Then
             SUStackExtension = -1
-            StackExtensionChecked = "-1"
+            StackExtensionChecked = "BDIE"
         End If
         If SLECustom.Checked Then
             SUStackExtension = CVD(SLEVal.Text)
@@ -108,7 +108,7 @@ Partial Public Class WBSetup
         StackExtensionValue = SLEVal.Text
         If STLEDie.Checked Then
             SUStichExtension = GetDefaultTo()
-            StitchExensionChecked = "Die"
+            StitchExensionChecked = "DIE"
         End If
         If STLECustom.Checked Then
             SUStichExtension = CVD(STLEVal.Text)
@@ -123,21 +123,21 @@ Partial Public Class WBSetup
         End If
         If Khz.Checked Then
             SUFrequency = CVD(Freq.Text) * 1000
-            FrequencyChecked = "KH"
+            FrequencyChecked = "KHZ"
         End If
         If Mhz.Checked Then
             SUFrequency = CVD(Freq.Text) * 1000000
-            FrequencyChecked = "MH"
+            FrequencyChecked = "MHZ"
         End If
         If Ghz.Checked Then
             SUFrequency = CVD(Freq.Text) * 1000000000
-            FrequencyChecked = "GH"
+            FrequencyChecked = "GHZ"
         End If
         FrequencyValue = Freq.Text
         ' The default gap comes from W2W, not from the text box.
         If GapDefault.Checked Then
             SUGap = W2W
-            GapChecked = "Default"
+            GapChecked = "DEFAULT"
         End If
         If GapCustom.Checked Then
             SUGap = CVD(GapVal.Text)
@@ -521,37 +521,37 @@ Partial Public Class WBSetup
         End If
         Freq.Text = FrequencyValue
         Ur = UCase(BaseLoopHeightChecked)
-        If Ur = "DEFAULT" Then
+        If Ur = "DEFAULT" Or Ur = "DIE" Then
             BLHDie.Checked = True
         ElseIf Ur = "CUSTOM" Then
             BLHCustom.Checked = True
         End If
         BLHval.Text = BaseLoopHeightValue
         Ur = UCase(BaseExtensionChecked)
-        If Ur = "DEFAULT" Then
+        If Ur = "DEFAULT" Or Ur = "DIE" Then
             BLEDie.Checked = True
         ElseIf Ur = "CUSTOM" Then
             BLECustom.Checked = True
         End If
         BLEVal.Text = BaseExtensionValue
         Ur = UCase(StackLoopHeightChecked)
-        If Ur = "DEFAULT" Then
+        If Ur = "DEFAULT" Or Ur = "DIE" Then
             SLHDie.Checked = True
         ElseIf Ur = "CUSTOM" Then
             SLHCustom.Checked = True
         End If
         SLHVal.Text = StackLoopHeightValue
         Ur = UCase(StackExtensionChecked)
-        If Ur = "DEFAULT" Then
+        If Ur = "DEFAULT" Or Ur = "DIE" Then
             SLEDie.Checked = True
-        ElseIf Ur = "BASEDIEEDGE" Then
+        ElseIf Ur = "BASEDIEEDGE" Or Ur = "BDIE" Then
             SLEBD.Checked = True
         ElseIf Ur = "CUSTOM" Then
             SLECustom.Checked = True
         End If
         SLEVal.Text = StackExtensionValue
         Ur = UCase(StitchExensionChecked)
-        If Ur = "DEFAULT" Then
+        If Ur = "DEFAULT" Or Ur = "DIE" Then
             STLEDie.Checked = True
         ElseIf Ur = "CUSTOM" Then
             STLECustom.Checked = True
