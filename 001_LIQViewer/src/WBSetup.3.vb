@@ -313,9 +313,8 @@ Partial Public Class WBSetup
         Logging = False
         If VLIQ.Visible Then
             ForceUpdate = True
-            ' Selecting the viewer and then this window gives the viewer a turn with focus while
-            ' leaving the settings window active.
-            VLIQ.Select()
+            ' The viewer rebuilds its model with the new settings while this window stays active.
+            VLIQ.BuildCube(False)
             ForceUpdate = True
         End If
         Me.Select()
