@@ -21,6 +21,7 @@ Partial Module CCP
         Path = Mid(Params.Tail, 1, I)
         ' Only the folder has to exist. The file name itself is not checked.
         If Directory.Exists(Path) = True Then
+            Call SaveLIQ(App_Path() & "3D.liq", False)
             Call View3D.DoExportDXF(App_Path(), WorkPath, 1, CurrentProject, Params.Tail)
             LogCmd = True
             Call SaveToLog("ExportDXF=" & Params.Tail)
