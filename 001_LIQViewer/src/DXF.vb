@@ -65,6 +65,7 @@ Public Class DXF
         ' A saved position is applied only when both Top and Left are non-zero; a saved edge at
         ' exactly 0 is ignored.
         If Not DXFLoc.Top = 0 And Not DXFLoc.Left = 0 Then
+            StartPosition = FormStartPosition.Manual
             Top = DXFLoc.Top
             Left = DXFLoc.Left
         End If

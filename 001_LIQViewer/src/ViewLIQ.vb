@@ -113,6 +113,7 @@ Public Class ViewLIQ
     ' Saved bounds apply only when both Top and Left are nonzero. A window saved at 0 falls back
     ' to CenterScreen.
     If DVLoc.Top <> 0 And DVLoc.Left <> 0 Then
+      Me.StartPosition = FormStartPosition.Manual
       Me.Top = DVLoc.Top
       Me.Left = DVLoc.Left
       Me.Width = DVLoc.Width

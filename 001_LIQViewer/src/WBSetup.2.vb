@@ -75,6 +75,7 @@ Partial Public Class WBSetup
         T.Left = -1000
         ' A stored position is used only when both Top and Left are nonzero.
         If Not WBLoc.Top = 0 And Not WBLoc.Left = 0 Then
+            Me.StartPosition = FormStartPosition.Manual
             Me.Top = WBLoc.Top
             Me.Left = WBLoc.Left
         End If
