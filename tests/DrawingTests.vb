@@ -51,4 +51,23 @@ Public Class DrawingTests
         Assert.Equal(Y - 50, Pad(N).cbp.Y)
     End Sub
 
+    ' The Move-to-tier buttons slide an SBP along its own edge, here the bottom one a drag gave it.
+    <Fact>
+    Public Sub MoveToTierSlidesSubstratePadsOnTheirEdge()
+        LoadTwoDies()
+        Assert.True(CCP.RunCCP("TierActive=1 True"))
+        Assert.True(CCP.RunCCP("TierActive=2 True"))
+        Assert.True(CCP.RunCCP("TierApply"))
+        Assert.True(CCP.RunCCP("AssignToTier=1 Pin 1"))
+        Assert.True(CCP.RunCCP("AssignOK"))
+        Dim N As Integer = PadOf("1")
+        Assert.Equal(0, Pad(N).sbp.Tier)
+        Pad(N).sbp.Edge = "B"
+        Assert.True(CCP.RunCCP("SelectSBP=A1"))
+        WireBondExplorer.My.MyProject.Forms.Main.TbTier2.PerformClick()
+        Assert.Equal(1, Pad(N).sbp.Tier)
+        Assert.Equal("B", Pad(N).sbp.Edge)
+        Assert.True(Pad(N).sbp.Y < -Project.Die(0).H / 2)
+    End Sub
+
 End Class
