@@ -73,4 +73,30 @@ Public Class RunCCPTests
         IO.File.Delete(Filn)
     End Sub
 
+    ' The toolbar's Pause, Step and Stop on a running script.
+    <Fact>
+    Public Sub PauseStepAndStopARunningScript()
+        Program.Start()
+        Dim Filn As String = IO.Path.Combine(IO.Path.GetTempPath(), "RunCCPTests2.kmd")
+        IO.File.WriteAllLines(Filn, {"Wait=True", "Wait 0.3", "Wait 0.3", "Wait 0.3", "Wait 0.3"})
+        ReDim WireBondExplorer.CCP.CmdList(0)
+        Dim M = WireBondExplorer.My.MyProject.Forms.Main
+        Dim Buttons() As ToolStripButton = {M.MTbPause, M.MTbStep, M.MTbStop}
+        Dim Clicks As Integer = 0
+        Dim T As New Timer With {.Interval = 50}
+        AddHandler T.Tick, Sub()
+                               Buttons(Clicks).PerformClick()
+                               Clicks += 1
+                               If Clicks = 3 Then T.Stop()
+                           End Sub
+        T.Start()
+        Assert.True(WireBondExplorer.CCP.RunCCP("Run=" & Filn))
+        Dim Log As String() = WireBondExplorer.CCP.CmdList
+        Assert.Contains("*Pause", Log)
+        Assert.Contains("*Step", Log)
+        Assert.Contains("*Run Terminated by Operator", Log)
+        Assert.Equal(2, Log.Count(Function(L) L = "Wait=0.3"))
+        IO.File.Delete(Filn)
+    End Sub
+
 End Class
