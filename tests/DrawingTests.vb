@@ -7,9 +7,8 @@ Public Class DrawingTests
     Private Shared Sub LoadTwoDies()
         Program.Start()
         WireBondExplorer.My.MyProject.Forms.Main.FileNew(False)
-        Dim Data As String = IO.Path.GetFullPath(Functions.App_Path() & "../../data/")
-        Assert.True(CCP.RunCCP("LoadPinlist=" & Data & "dieA.pinlist"))
-        Assert.True(CCP.RunCCP("LoadPinlist=" & Data & "dieB.pinlist"))
+        Assert.True(CCP.RunCCP("LoadPinlist=" & Program.Data() & "dieA.pinlist"))
+        Assert.True(CCP.RunCCP("LoadPinlist=" & Program.Data() & "dieB.pinlist"))
         Assert.Equal(6, UBound(Pad))
     End Sub
 

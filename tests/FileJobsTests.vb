@@ -62,9 +62,8 @@ Public Class FileJobsTests
         Tm.Stop()
         If Directory.Exists(O) Then Directory.Delete(O, True)
         Directory.CreateDirectory(O)
-        Dim Data As String = Path.GetFullPath(Path.Combine(Functions.App_Path(), "../../data/"))
-        File.Copy(Data & "dieA.pinlist", O & "dieA.pinlist", True)
-        File.Copy(Data & "dieB.pinlist", O & "dieB.pinlist", True)
+        File.Copy(Program.Data() & "dieA.pinlist", O & "dieA.pinlist", True)
+        File.Copy(Program.Data() & "dieB.pinlist", O & "dieB.pinlist", True)
         CCP.LogCmd = False
         M.FileNew(False)
         Assert.True(CCP.RunCCP("LoadPinlist=" & O & "dieA.pinlist"))

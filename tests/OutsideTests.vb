@@ -23,12 +23,8 @@ Public Class OutsideTests
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "OutsideTests")
         Directory.CreateDirectory(Dir)
         Dim A As String = Path.Combine(Dir, "U1.pinlist"), B As String = Path.Combine(Dir, "U2.pinlist")
-        File.WriteAllLines(A, {"COMPONENT U1", "PART CHIPA", "DIE WIDTH 2000", "DIE HEIGHT 1500", "DIE THICKNESS 200",
-            "ORIGIN Center", "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET",
-            "1 80 60 -900 0 A1 Signal NETA", "2 80 60 0 700 A2 Power VDD", "3 80 60 900 0 A3 Ground VSS", "4 80 60 0 -700 A4 Signal NETB"})
-        File.WriteAllLines(B, {"COMPONENT U2", "PART CHIPB", "DIE WIDTH 1000", "DIE HEIGHT 1000", "DIE THICKNESS 150",
-            "ORIGIN Center", "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET",
-            "1 50 50 -450 0 B1 Signal NETA", "2 50 50 450 0 B2 Signal NETB"})
+        File.Copy(Program.Data() & "dieA.pinlist", A, True)
+        File.Copy(Program.Data() & "dieB.pinlist", B, True)
         Functions.ClearDB()
         Functions.ReadPinList(A)
         Functions.ReadPinList(B)

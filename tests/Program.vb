@@ -9,6 +9,11 @@ Module Program
 
     Private Started As Boolean
 
+    ''' <summary>The folder of the tests' two pin lists (dieA: U1 with 4 pads, dieB: U2 with 2).</summary>
+    Function Data() As String
+        Return IO.Path.GetFullPath(Functions.App_Path() & "../../data/")
+    End Function
+
     Sub Start()
         If Started Then Exit Sub
         Started = True
