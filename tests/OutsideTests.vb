@@ -131,9 +131,9 @@ Public Class OutsideTests
         L.Stop()
         Dim Dir As String = Path.Combine(Stubs(), "SmtpStandIn")
         Dim Server As Process = Process.Start(New ProcessStartInfo("mono",
-            """" & Path.Combine(Dir, "bin/Release/SmtpStandIn.exe") & """ " & Port & " """ & Path.Combine(Dir, "bin/smtp.pfx") & """ """ & Outfile & """") With {.UseShellExecute = False})
+            """" & Path.Combine(Dir, "bin/Release/SmtpStandIn.exe") & """ " & Port & " """ & Path.Combine(Dir, "bin/smtp.pfx") & """ """ & Outfile & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Try
-            Threading.Thread.Sleep(1500)
+            Server.StandardOutput.ReadLine()                     ' "SMTP stand-in on ...": it listens
             WireBondExplorer.My.MySettings.Default("SmtpHost") = "localhost"
             WireBondExplorer.My.MySettings.Default("SmtpPort") = Port
             Dim T As New Timer With {.Interval = 100}

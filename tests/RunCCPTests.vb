@@ -84,10 +84,14 @@ Public Class RunCCPTests
         Dim Buttons() As ToolStripButton = {M.MTbPause, M.MTbStep, M.MTbStop}
         Dim Clicks As Integer = 0
         Dim T As New Timer With {.Interval = 50}
+        ' Pause after the first wait, Step once, Stop after the second wait: driven by the log, not the clock.
         AddHandler T.Tick, Sub()
-                               Buttons(Clicks).PerformClick()
-                               Clicks += 1
-                               If Clicks = 3 Then T.Stop()
+                               Dim Waits As Integer = WireBondExplorer.CCP.CmdList.Count(Function(L) L = "Wait=0.3")
+                               If Clicks = 0 AndAlso Waits = 1 OrElse Clicks = 1 OrElse Clicks = 2 AndAlso Waits = 2 Then
+                                   Buttons(Clicks).PerformClick()
+                                   Clicks += 1
+                                   If Clicks = 3 Then T.Stop()
+                               End If
                            End Sub
         T.Start()
         Assert.True(WireBondExplorer.CCP.RunCCP("Run=" & Filn))
