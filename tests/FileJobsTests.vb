@@ -147,6 +147,21 @@ Public Class FileJobsTests
         Assert.True(CCP.RunCCP("LoadLIQ=" & O & "two.liq"))
         ' Back bias of die 0 included: its "* Back Bias" line was skipped as a comment.
         Assert.Equal(Before, Snap(False))
+        ' Saved again, each wire starts on its die's top (CBPZ): U1 is 200 thick, U2 150 on top of it.
+        Assert.True(CCP.RunCCP("SaveLIQ=" & O & "again.liq"))
+        Dim CBPZ = File.ReadAllLines(O & "again.liq").Where(Function(L) L.StartsWith("WB ")).Select(Function(L) L.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Reverse().ElementAt(1))
+        Assert.Equal({"200.000", "200.000", "350.000"}, CBPZ)
+    End Sub
+
+    ' Print to File: the report beside the project gives each die's thickness.
+    <Fact>
+    Public Sub PrintToFileReportsEachDiesThickness()
+        TwoDies()
+        Assert.True(CCP.RunCCP("SaveProject=" & O & "two.prj"))
+        Vars.PrintMode = Vars.PrintTypeOPTN.FILE_
+        M.SaveToFile(1, 100, 0, 0, 0)
+        Dim Line As String = File.ReadAllLines(O & "two.rtf").First(Function(L) L.Contains("Die Thickness"))
+        Assert.Matches("Die Thickness \(z\) = 200 +150 ", Line)
     End Sub
 
     <Fact>

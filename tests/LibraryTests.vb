@@ -104,6 +104,28 @@ Public Class LibraryTests
         End With
     End Sub
 
+    ' The typed ExportDXF=<file> of a saved project, as the first 3D action: it names the project
+    ' as the LR report does and reads the work path's wire bond settings.
+    <Fact>
+    Public Sub TypedExportDXFNamesTheProjectAndReadsItsWireSetup()
+        Program.Start()
+        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "liqtest4") & "/"
+        IO.Directory.CreateDirectory(Dir)
+        IO.File.Copy(Program.Data() & "dieA.pinlist", Dir & "dieA.pinlist", True)
+        WireBondExplorer.Functions.ClearDB()
+        For Each Kmd As String In {"LoadPinlist=" & Dir & "dieA.pinlist", "TierActive=1 True", "TierOK",
+                                   "AssignToTier=1 PIN 1 2", "AssignOK", "SaveProject=" & Dir & "two.prj"}
+            Assert.True(WireBondExplorer.CCP.RunCCP(Kmd), Kmd)
+        Next
+        IO.File.WriteAllLines(Dir & "WBSU.dat", {"BaseLoopHeightChecked=Custom", "BaseLoopHeightValue=200"})
+        Vars.SUBaseLoopHeight = 0
+        Assert.True(WireBondExplorer.CCP.RunCCP("ExportDXF=" & Dir & "two.dxf"))
+        Assert.Equal(Dir & "two_LR.doc", Vars.WorkPath & Vars.ProName & "_LR.doc")
+        Assert.Equal(WireBondExplorer.Vars.Project.Tiers(0).W2W / 1000, Vars.W2W)
+        Assert.Equal(200.0, Vars.SUBaseLoopHeight)
+        WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
+    End Sub
+
     ' ExportDXF=<file> with the 3D view never drawn: a 3DFACE per pad face, a POLYLINE per wire,
     ' and the stitch labelled with its own pad.
     <Fact>

@@ -60,6 +60,9 @@ Public Class RunCCPTests
         ReDim WireBondExplorer.CCP.CmdList(0)
         WireBondExplorer.CCP.WaitActive = True
         WireBondExplorer.Vars.LastWaitTime = ""
+        ' Esc on the main window before the run does not stop it.
+        Dim M = WireBondExplorer.My.MyProject.Forms.Main
+        M.GetType().GetMethod("Main_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M, New KeyEventArgs(Keys.Escape)})
 
         Assert.True(WireBondExplorer.CCP.RunCCP("Run=" & Filn))
 
@@ -70,6 +73,7 @@ Public Class RunCCPTests
         Assert.Contains("***ERROR in Command NoSuchCommand 1", WireBondExplorer.CCP.CmdList)
         Assert.Contains("Wait=True", WireBondExplorer.CCP.CmdList)
         Assert.Contains("***End Run", WireBondExplorer.CCP.CmdList)
+        Assert.DoesNotContain("*Run Terminated by Operator", WireBondExplorer.CCP.CmdList)
         IO.File.Delete(Filn)
     End Sub
 

@@ -96,6 +96,29 @@ Public Class ToolsTests
         Assert.True(Typed("TierCancel"))
     End Sub
 
+    ' Delete Component from the window, as its button does after Yes, and typed: the window
+    ' stays on the remaining die.
+    <Fact>
+    Public Sub DeleteComponentRemovesTheDieAndItsPads()
+        Dim PP As ProjectProp = WireBondExplorer.My.MyProject.Forms.ProjectProp
+        For Each FromWindow As Boolean In {True, False}
+            LoadTwoDies()
+            If FromWindow Then
+                Assert.True(Typed("ProjectProperties"))
+                PP.ComponentList.SelectedIndex = 1
+                Assert.True(PP.DeleteComponent())
+            Else
+                Assert.True(Typed("DeleteComponent=U2"))
+            End If
+            Assert.Equal(1, UBound(Vars.Project.Die))
+            Assert.Equal("U1", Vars.Project.Die(0).Component)
+            Assert.Equal(6, UBound(Vars.Pad))
+            Assert.True(PP.Visible)
+            Assert.Equal("U1", PP.ComponentList.Text)
+        Next
+        Assert.True(Typed("ProjectCancel"))
+    End Sub
+
     <Fact>
     Public Sub AttachApplySetsTheStyleAndCancelKeepsIt()
         LoadTwoDies()
@@ -154,6 +177,42 @@ Public Class ToolsTests
         Next
         Assert.True(Typed("SelectOK"))
         Assert.Equal("SelectOK", LastLogged())
+    End Sub
+
+    ' Three edges and no tier: the SBPs on those edges.
+    <Fact>
+    Public Sub SelectByThreeEdgesSelectsTheirSBPs()
+        LoadTwoDies()
+        AssignAllToTier1()
+        Assert.True(Typed("SelectBy=SBP"))
+        Assert.True(Typed("SelectClear"))
+        For Each E As String In {"Left", "Bottom", "Right"}
+            Assert.True(Typed("SelectEdge=" & E & " True"))
+        Next
+        Assert.True(Typed("SelectApply"))
+        For i As Integer = 0 To UBound(Vars.Pad) - 1
+            Assert.Equal(Vars.Pad(i).sbp.Edge <> "T", Vars.Pad(i).sbp.S)
+        Next
+        Assert.True(Typed("SelectOK"))
+    End Sub
+
+    ' Split deals the pads over the ticked boxes of active tiers only: tiers 3 and 4 are inactive
+    ' and their boxes start ticked.
+    <Fact>
+    Public Sub SplitDealsOverActiveTiersOnly()
+        LoadTwoDies()
+        Assert.True(Typed("TierActive=2 True"))
+        Assert.True(Typed("TierOK"))
+        Assert.True(Typed("AssignSplit=1 True"))
+        Assert.True(Typed("AssignSplit=2 True"))
+        Assert.True(Typed("AssignSelectAll"))
+        Assert.True(Typed("AssignSplit"))
+        Assert.True(Typed("AssignOK"))
+        Dim Tiers As New List(Of Integer)
+        For i As Integer = 0 To 5
+            Tiers.Add(Vars.Pad(i).sbp.Tier)
+        Next
+        Assert.Equal({0, 1}, Tiers.Distinct().OrderBy(Function(T) T).ToArray())
     End Sub
 
     <Fact>

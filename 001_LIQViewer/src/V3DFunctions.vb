@@ -40,6 +40,14 @@ Public Class V3DFunctions
 
         LoadLIQ(AppPath)
         ProName = ProjectName
+        ' The wire settings are read as the export window's Load reads them.
+        If System.IO.File.Exists(WorkPath & "WBSU.dat") Then
+            LoadWBSU(WorkPath & "WBSU.dat")
+        ElseIf System.IO.File.Exists(AppPath & "WBSU.dat") Then
+            LoadWBSU(AppPath & "WBSU.dat")
+        Else
+            ResetVals()
+        End If
         DXFX.DoSaveDXF(Filn)
     End Sub
 

@@ -1033,19 +1033,19 @@ goout1:
         ' of tiers. UpdateSplit enables the Split button only for two or more.
         ReDim Tiers(0)
 
-        If T1_Split.Checked = True Then
+        If T1_Split.Checked And Project.Tiers(0).Active Then
             Tiers(UBound(Tiers)) = 1
             ReDim Preserve Tiers(UBound(Tiers) + 1)
         End If
-        If T2_Split.Checked = True Then
+        If T2_Split.Checked And Project.Tiers(1).Active Then
             Tiers(UBound(Tiers)) = 2
             ReDim Preserve Tiers(UBound(Tiers) + 1)
         End If
-        If T3_Split.Checked = True Then
+        If T3_Split.Checked And Project.Tiers(2).Active Then
             Tiers(UBound(Tiers)) = 3
             ReDim Preserve Tiers(UBound(Tiers) + 1)
         End If
-        If T4_Split.Checked = True Then
+        If T4_Split.Checked And Project.Tiers(3).Active Then
             Tiers(UBound(Tiers)) = 4
             ReDim Preserve Tiers(UBound(Tiers) + 1)
         End If
@@ -1212,10 +1212,10 @@ goout1:
     Private Sub UpdateSplit()
         Me.Split.Enabled = False
         Dim I As Integer = 0
-        If T1_Split.Checked Then I = I + 1
-        If T2_Split.Checked Then I = I + 1
-        If T3_Split.Checked Then I = I + 1
-        If T4_Split.Checked Then I = I + 1
+        If T1_Split.Checked And Project.Tiers(0).Active Then I = I + 1
+        If T2_Split.Checked And Project.Tiers(1).Active Then I = I + 1
+        If T3_Split.Checked And Project.Tiers(2).Active Then I = I + 1
+        If T4_Split.Checked And Project.Tiers(3).Active Then I = I + 1
         If I > 1 Then
             Me.Split.Enabled = True
         End If

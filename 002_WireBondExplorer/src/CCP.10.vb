@@ -551,6 +551,7 @@ Err:
         Running = True
         Pause = False
         NextStep = False
+        EscKey = False
         Main.UpdateRun()
         For i = 0 To UBound(XC) - 1
             ' While Pause is set, DoEvents lets the form set NextStep, EscKey or Pause. NextStep

@@ -22,7 +22,7 @@ Partial Module CCP
         ' Only the folder has to exist. The file name itself is not checked.
         If Directory.Exists(Path) = True Then
             Call SaveLIQ(App_Path() & "3D.liq", False)
-            Call View3D.DoExportDXF(App_Path(), WorkPath, 1, CurrentProject, Params.Tail)
+            Call View3D.DoExportDXF(App_Path(), WorkPath, Project.Tiers(0).W2W / 1000, GetName(CurrentProject), Params.Tail)
             LogCmd = True
             Call SaveToLog("ExportDXF=" & Params.Tail)
             Return True

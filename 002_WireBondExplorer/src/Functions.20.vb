@@ -65,15 +65,9 @@ Partial Module Functions
         ' SelectList is reset to its single spare slot before the redraw below, so no selection is
         ' painted.
         SBPSelectMode = False : CBPSelectMode = False : WireSelectMode = False : DieSelectMode = False : StitchSelectMode = False : ReDim SelectList(0) : ClearEditMode()
-        ' Clearing Owner detaches each tool window from the main form. Owned forms always stay
-        ' above their owner, so without this the BringToFront call below could not cover them.
-        If Defaults.Visible Then Defaults.Owner = Nothing
-        If Attach.Visible Then Attach.Owner = Nothing
-        If Assign.Visible Then Assign.Owner = Nothing
-        If FanOut.Visible Then FanOut.Owner = Nothing
-        If PadProp.Visible Then PadProp.UpdateNoSelect() : PadProp.Owner = Nothing
-        If ProjectProp.Visible Then ProjectProp.Owner = Nothing
-        If TierProp.Visible Then TierProp.Owner = Nothing
+        ' The tool windows keep Main as their owner, so they stay above it. Under Mono a window
+        ' whose Owner is cleared is taken off the screen for good.
+        If PadProp.Visible Then PadProp.UpdateNoSelect()
         Main.BringToFront() : TakeSnapshot(True)
         If Not UseWith = "" Then
             LogCmd = True : CCP.SaveToLog("EndWith") : UseWith = ""

@@ -64,8 +64,9 @@ Partial Module Functions
                 Pad(sw).cbp.PPin = ""
                 Pad(sw).cbp.X = CVL(Tmps(3))
                 Pad(sw).cbp.Y = CVL(Tmps(4))
-                ' A pad sits on the top surface of its die: offset plus thickness, times 1000.
-                Pad(sw).cbp.Z = (Project.Die(Pad(sw).cbp.dieID).Z + Project.Die(Pad(sw).cbp.dieID).T) * 1000
+                ' A pad sits on the top surface of its die: offset plus thickness, both already in
+                ' thousandths.
+                Pad(sw).cbp.Z = (Project.Die(Pad(sw).cbp.dieID).Z + Project.Die(Pad(sw).cbp.dieID).T)
                 Pad(sw).cbp.Edge = Tmps(8)
                 ' On top and bottom edges, column 6 is the height and column 7 the width. On other
                 ' edges they swap.

@@ -64,6 +64,7 @@ Partial Module Functions
 						DXFLoc.Width = CVI(Tmps(3))
 						DXFLoc.Height = CVI(Tmps(4))
 					Case "LOCATION"
+						Main.StartPosition = FormStartPosition.Manual
 						Main.Left = CVI(Tmps(1))
 						Main.Top = CVI(Tmps(2))
 						Main.Width = CVI(Tmps(3))

@@ -223,9 +223,9 @@ PrintErr:
                 s = s & Clip2(Format((Project.Die(i).H / 1000), ""), 12)
             Next
             .AppendText(s & vbCrLf)
-            s = vbTab & "Die Thickness (z) = " & Clip2(Format((Project.Die(0).Z / 1000), ""), 12)
+            s = vbTab & "Die Thickness (z) = " & Clip2(Format((Project.Die(0).T / 1000), ""), 12)
             For i = 1 To UBound(Project.Die) - 1
-                s = s & Clip2(Format((Project.Die(i).Z / 1000), ""), 12)
+                s = s & Clip2(Format((Project.Die(i).T / 1000), ""), 12)
             Next
             .AppendText(s & vbCrLf)
             s = vbTab & "Back Bias         = " & Clip2(Project.Die(0).BB, 12)

@@ -466,7 +466,7 @@ Partial Public Class Main
         DP.BackColor = Color.White
         TakeSnapshot(True)
         PDoc1.Print()
-        DP.BackColor = Color.Black
+        PrintFlag = False : DP.BackColor = Color.Black
         TakeSnapshot(True)
         If PrintErr Then GoTo PrintProjectErr
         PrintFlag = False : PrintErr = False

@@ -252,10 +252,6 @@ ErrorHandler:
         SaveWireBondFiles = False
     End Function
 
-    Private Sub Cmd_MouseWheel(sender As Object, e As MouseEventArgs) Handles Cmd.MouseWheel
-        If Vars.MouseOverDP Then Main_MouseWheel(sender, e)
-    End Sub
-
     Private Sub Cmd_TextChanged(sender As Object, e As EventArgs) Handles Cmd.TextChanged
     End Sub
 

@@ -641,7 +641,7 @@ Partial Class Main
         '
         Me.X.AutoSize = False
         Me.X.Name = "X"
-        Me.X.Size = New System.Drawing.Size(100, 17)
+        Me.X.Size = New System.Drawing.Size(130, 17)
         Me.X.Text = "X ="
         Me.X.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -649,7 +649,7 @@ Partial Class Main
         '
         Me.Y.AutoSize = False
         Me.Y.Name = "Y"
-        Me.Y.Size = New System.Drawing.Size(100, 17)
+        Me.Y.Size = New System.Drawing.Size(130, 17)
         Me.Y.Text = "Y ="
         Me.Y.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -657,7 +657,7 @@ Partial Class Main
         '
         Me.misc.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.misc.Name = "misc"
-        Me.misc.Size = New System.Drawing.Size(512, 17)
+        Me.misc.Size = New System.Drawing.Size(452, 17)
         Me.misc.Spring = True
         Me.misc.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '

@@ -144,7 +144,9 @@ Public Class ProjectProp
         Dim Lock As Boolean = LogCmd
         Dim l As Integer
 
-        If ComponentList.Items.Count = 0 Then
+        ' Under Mono, removing the selected component raises SelectedIndexChanged with no
+        ' selection, so an empty selection is shown as an empty list.
+        If ComponentList.SelectedIndex < 0 Then
             Part.Text = ""
             PinList.Text = ""
             ID.Text = ""

@@ -221,10 +221,10 @@ Public Class Sel
                             SelIt(N, True)
                         End If
 
-                    ' Only edge bits are set, one edge (16, 32, 64, 128) or two (48 = L+B, 80 =
-                    ' L+R, 144 = L+T, 96 = B+R, 160 = B+T, 192 = R+T). Any pad on a checked edge
-                    ' is selected, whatever its tier.
-                    Case 16, 32, 64, 128, 48, 80, 144, 96, 160, 192
+                    ' Only edge bits are set, one edge (16, 32, 64, 128), two (48 = L+B, 80 =
+                    ' L+R, 144 = L+T, 96 = B+R, 160 = B+T, 192 = R+T), three or all four. Any pad
+                    ' on a checked edge is selected, whatever its tier.
+                    Case 16, 32, 64, 128, 48, 80, 144, 96, 160, 192, 112, 176, 208, 224, 240
                         'We are either selecting all tier on chip or No tier and secondary edges
                         If SelL.Checked And Pad(N).sbp.Edge = "L" Then SelIt(N, True)
                         If SelB.Checked And Pad(N).sbp.Edge = "B" Then SelIt(N, True)

@@ -427,6 +427,7 @@ Public Class Stitches
         If AutoApply.Checked Then
             Stitch = TmpStitch
             ReDim Preserve Stitch(UBound(TmpStitch))
+            TakeSnapshot(True)
         End If
     End Sub
 
