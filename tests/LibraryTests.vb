@@ -104,12 +104,10 @@ Public Class LibraryTests
         End With
     End Sub
 
-    ' The typed ExportDXF=<file> of a saved project, as the first 3D action: it names the project
-    ' as the LR report does and reads the work path's wire bond settings.
-    <Fact>
-    Public Sub TypedExportDXFNamesTheProjectAndReadsItsWireSetup()
+    ' Die U1 with wires on pins 1 and 2, typed in and saved as <temp>/<Folder>/two.prj; returns the folder.
+    Private Function SavedTwoWireProject(ByVal Folder As String) As String
         Program.Start()
-        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "liqtest4") & "/"
+        Dim Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), Folder) & "/"
         IO.Directory.CreateDirectory(Dir)
         IO.File.Copy(Program.Data() & "dieA.pinlist", Dir & "dieA.pinlist", True)
         WireBondExplorer.Functions.ClearDB()
@@ -117,12 +115,36 @@ Public Class LibraryTests
                                    "AssignToTier=1 PIN 1 2", "AssignOK", "SaveProject=" & Dir & "two.prj"}
             Assert.True(WireBondExplorer.CCP.RunCCP(Kmd), Kmd)
         Next
+        Return Dir
+    End Function
+
+    ' The typed ExportDXF=<file> of a saved project, as the first 3D action: it names the project
+    ' as the LR report does and reads the work path's wire bond settings.
+    <Fact>
+    Public Sub TypedExportDXFNamesTheProjectAndReadsItsWireSetup()
+        Dim Dir As String = SavedTwoWireProject("liqtest4")
         IO.File.WriteAllLines(Dir & "WBSU.dat", {"BaseLoopHeightChecked=Custom", "BaseLoopHeightValue=200"})
         Vars.SUBaseLoopHeight = 0
         Assert.True(WireBondExplorer.CCP.RunCCP("ExportDXF=" & Dir & "two.dxf"))
         Assert.Equal(Dir & "two_LR.doc", Vars.WorkPath & Vars.ProName & "_LR.doc")
         Assert.Equal(WireBondExplorer.Vars.Project.Tiers(0).W2W / 1000, Vars.W2W)
         Assert.Equal(200.0, Vars.SUBaseLoopHeight)
+        WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
+    End Sub
+
+    ' Typed 3DLREstimator as the first 3D action of a session, started as the README starts it:
+    ' Wire Bond Setup is opened as from the menu and the report is written beside the project.
+    <Fact>
+    Public Sub TypedLREstimatorFirstWritesTheReportBesideTheProject()
+        Dim Dir As String = SavedTwoWireProject("liqtest5")
+        Dim View As New V3DFunctions
+        If View.WBSUisActive() Then View.CCP("3DCancel")
+        Vars.AppPath = "" : Vars.WorkPath = "" : Vars.ProName = ""
+        IO.Directory.SetCurrentDirectory(WireBondExplorer.Functions.App_Path())
+        Assert.True(WireBondExplorer.CCP.RunCCP("3DLREstimator"))
+        Assert.True(View.WBSUisActive())
+        Assert.Matches("Pad: 2 .*\s+Length: +[1-9]", IO.File.ReadAllText(Dir & "two_LR.doc"))
+        View.CCP("3DCancel")
         WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
     End Sub
 

@@ -119,6 +119,32 @@ Public Class ToolsTests
         Assert.True(Typed("ProjectCancel"))
     End Sub
 
+    ' With three dies, deleting U1 keeps the other stitches on U2 and U3; each later delete takes
+    ' the stitches of its die, the last one leaves none.
+    <Fact>
+    Public Sub DeleteComponentRenumbersTheRemainingStitches()
+        LoadTwoDies()
+        File.WriteAllLines(Path.GetTempPath() & "ToolsC.pinlist", {"COMPONENT U3", "PART CHIPC", "DIE WIDTH 800",
+            "DIE HEIGHT 800", "DIE THICKNESS 100", "ORIGIN Center", "BACK BIAS NC",
+            "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET", "1 50 50 -350 0 C1 Signal NETA", "2 50 50 350 0 C2 Signal NETB"})
+        Assert.True(Typed("LoadPinList=" & Path.GetTempPath() & "ToolsC.pinlist"))
+        Assert.True(Typed("StitchAutoApply=True"))
+        For Each Pair As String In {"1 1b", "1a 2b", "1b 2b"}
+            Assert.True(Typed("AddStitch=" & Pair))
+        Next
+        Assert.True(Typed("StitchOK"))
+        Assert.True(Typed("DeleteComponent=U1"))
+        Assert.Equal(2, UBound(Vars.Stitch))
+        Assert.Equal({0, 1, 1, 1}, {Vars.Stitch(0).cbp1Die, Vars.Stitch(0).cbp2Die, Vars.Stitch(1).cbp1Die, Vars.Stitch(1).cbp2Die})
+        Assert.True(Typed("DeleteComponent=U2"))
+        Assert.Equal(1, UBound(Vars.Stitch))
+        Assert.Equal("1b", Vars.Stitch(0).cbp1Pin)
+        Assert.True(Typed("DeleteComponent=U3"))
+        Assert.Equal(0, UBound(Vars.Stitch))
+        Assert.Equal(0, UBound(Vars.Project.Die))
+        WireBondExplorer.My.MyProject.Forms.ProjectProp.Close()
+    End Sub
+
     <Fact>
     Public Sub AttachApplySetsTheStyleAndCancelKeepsIt()
         LoadTwoDies()
@@ -245,6 +271,36 @@ Public Class ToolsTests
         Assert.True(Typed("StitchAutoApply=False"))
         Assert.True(Typed(LastLogged()))
         WireBondExplorer.My.MyProject.Forms.Stitches.CancelBtonClick()
+    End Sub
+
+    ' Save Stitches to File follows the applied stitches: after Add then Apply, and after Add with
+    ' Auto Apply.
+    <Fact>
+    Public Sub StitchSaveEnabledOnceTheStitchIsApplied()
+        LoadTwoDies()
+        For Each Auto As Boolean In {False, True}
+            Assert.True(Typed("StitchAutoApply=" & Auto))
+            Assert.True(Typed("AddStitch=2 1a"))
+            If Not Auto Then Assert.True(Typed("StitchApply"))
+            Assert.True(WireBondExplorer.My.MyProject.Forms.Stitches.SaveStitchBton.Enabled)
+            Assert.True(Typed("StitchCancel"))
+            ReDim Vars.Stitch(0)
+        Next
+    End Sub
+
+    ' A script made of logged lines: the Stitch Manager opened, a stitch added and OKed, a zoom step.
+    <Fact>
+    Public Sub LoggedStitchAndZoomLinesRunAgainFromAKmd()
+        LoadTwoDies()
+        Dim Filn As String = Path.GetTempPath() & "ToolsStitch.kmd"
+        File.WriteAllLines(Filn, {"StitchTool", "StitchAutoApply=False", "AddStitch=2 1a", "StitchOK", "Zout"})
+        Dim ZF As Single = Vars.ZF
+        ReDim CCP.CmdList(0)
+        Assert.True(Typed("Run=" & Filn))
+        Assert.Equal(1, UBound(Vars.Stitch))
+        Assert.Equal("1a", Vars.Stitch(0).cbp2Pin)
+        Assert.Equal(ZF / 2, Vars.ZF)
+        Assert.DoesNotContain(CCP.CmdList, Function(L) L IsNot Nothing AndAlso L.StartsWith("***ERROR"))
     End Sub
 
     <Fact>

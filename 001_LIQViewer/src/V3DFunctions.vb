@@ -60,6 +60,8 @@ Public Class V3DFunctions
         ' On a repeat call, Tick is not re-enabled and ProName is not updated.
         If WBSUActive = False Then
             WBSU.Show()
+            ' Load sets the flag on the first show only; a closed window is only hidden.
+            WBSUActive = True
             WBSU.Tick.Enabled = True
             ProName = ProjectName
         Else

@@ -286,8 +286,29 @@ Partial Module CCP
                 Case "DEFAULTATTACHPOINTSTYLE" : RunCCP = CCPDefAttachPointStyle()
                 Case "ATTACHPOINTSTYLE" : RunCCP = CCPAttachPointStyle()
                 Case "DEFAULTATTACHMARGIN" : RunCCP = CCPDefAttachMargin()
+                Case "STITCHTOOL" : RunCCP = ShowStitch()
+                Case "STITCHAPPLY" : RunCCP = ShowStitch() : Stitches.ApplyBtonClick()
+                Case "STITCHOK" : RunCCP = ShowStitch() : Stitches.OKBtonClick()
+                Case "STITCHCANCEL" : RunCCP = ShowStitch() : Stitches.CancelBtonClick()
+                Case "SPLITTOOL" : RunCCP = ShowSplit()
+                Case "EXPORTLIQTOOL" : RunCCP = ShowExportLIQ()
+                Case "ZOUT" : Zout() : RunCCP = True
+                Case "ZALL" : Zall() : RunCCP = True
+                Case "PANUP" : PanUp() : RunCCP = True
+                Case "PANDOWN" : PanDown() : RunCCP = True
+                Case "PANLEFT" : PanLeft() : RunCCP = True
+                Case "PANRIGHT" : PanRight() : RunCCP = True
+                Case "3DWBSU" : Main.DoDoWireBondSetup() : RunCCP = True
+                Case "3DVIEW" : Main.DoDoView3D() : RunCCP = True
+                Case "SAVEWIREBONDFILES" : RunCCP = Main.SaveWireBondFiles(Params.Tail)
                 Case Else
-                    ' The library's 3D window commands are run by its own processor.
+                    ' The library's 3D window commands are run by its own processor. It gets the
+                    ' layout, paths and project only when its window is opened as from the menu.
+                    If UCase(Key) = "3DVIEWCANCEL" Then
+                        If Not View3D.ViewisActive Then Main.DoDoView3D()
+                    ElseIf UCase(Key) Like "3D*" And Not View3D.WBSUisActive Then
+                        Main.DoDoWireBondSetup()
+                    End If
                     If UCase(Key) Like "3D*" Then RunCCP = View3D.CCP(Key & "=" & Params.Tail)
             End Select
             If RunCCP Then ClearCmdLine()

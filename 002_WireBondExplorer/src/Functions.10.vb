@@ -205,17 +205,12 @@ Partial Module Functions
         Dim color As System.Drawing.Color
 
         Dim aSP1x, aSP1y As Single
-        Dim C1X, C1Y, C2X, C2Y As Single
         Dim xU, yU As Single
         Dim xd, yd As Single
         Dim aCP1x, aCP1y, aCP2x, aCP2y As Single
 
         Dim T1, T2 As String
         T1 = "" : T2 = ""
-        C1X = (Project.Die(Stitch(S).cBp1die).x / 1000)
-        C1Y = (Project.Die(Stitch(S).cBp1die).y / 1000)
-        C2X = (Project.Die(Stitch(S).cBp2die).x / 1000)
-        C2Y = (Project.Die(Stitch(S).cBp2die).y / 1000)
 
         ' Get X and Y Offsets.  (Can be 0 for both of they don't exists.
         If Project.Options.DDWires = True Then
@@ -223,12 +218,12 @@ Partial Module Functions
             yd = (Stitch(S).cbp1yoff) / 1000
             xU = (Stitch(S).cbp2xoff) / 1000
             yU = (Stitch(S).cbp2yoff) / 1000
-            ' Stitch points are relative to their own die, so each end adds that die's centre. The
-            ' two ends can be on different dies.
-            aCP1x = (Stitch(S).cBp1x) + C1X
-            aCP1Y = (Stitch(S).cBp1y) + C1Y
-            aCP2x = (Stitch(S).cBp2x) + C2X
-            aCP2Y = (Stitch(S).cBp2y) + C2Y
+            ' Stitch points are absolute, with their die's offset already in them. The two ends can
+            ' be on different dies.
+            aCP1x = (Stitch(S).cBp1x)
+            aCP1Y = (Stitch(S).cBp1y)
+            aCP2x = (Stitch(S).cBp2x)
+            aCP2Y = (Stitch(S).cBp2y)
 
             'calculate bp's WITH offset
             Select Case Stitch(S).cBp1Edg
@@ -310,7 +305,8 @@ Partial Module Functions
             End Select
 
             ' Draw the line between both bond points
-            LW = Project.Tiers(Pad(0).sbp.Tier).WW / 1000 * ZF
+            ' Before tier assignment the first pad's tier is -1; tier 1's wire width is used then.
+            LW = Project.Tiers(Math.Max(Pad(0).sbp.Tier, 0)).WW / 1000 * ZF
             If Stitch(S).S Then
                 color = System.Drawing.Color.Yellow
             Else

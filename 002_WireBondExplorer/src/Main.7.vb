@@ -709,7 +709,7 @@ PrintProjectErr:
     Private Sub DoWireBondSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoWireBondSetup.Click
         DoDoWireBondSetup()
     End Sub
-    Private Sub DoDoWireBondSetup()
+    Public Sub DoDoWireBondSetup()
         LogCmd = True
         SaveToLog("3DWBSU")
         ' Each 3D hand-off first rewrites 3D.liq in the application folder from the current
@@ -723,7 +723,7 @@ PrintProjectErr:
     Private Sub DoView3D_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DoView3D.Click
         DoDoView3D()
     End Sub
-    Private Sub DoDoView3D()
+    Public Sub DoDoView3D()
         LogCmd = True
         SaveToLog("3DView")
         SaveLIQ(App_Path() & "3D.liq", False)

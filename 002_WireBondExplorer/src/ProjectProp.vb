@@ -352,6 +352,11 @@ SKIP1:
                 End If
             Next j
         Next i
+        ' The stitches' die indexes move down with the dies after the deleted one.
+        For i = 0 To UBound(Stitch) - 1
+            If Stitch(i).cbp1Die > CCid Then Stitch(i).cbp1Die -= 1
+            If Stitch(i).cbp2Die > CCid Then Stitch(i).cbp2Die -= 1
+        Next i
 
         Zall()
         LogCmd = Lock

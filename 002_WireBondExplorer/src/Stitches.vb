@@ -108,6 +108,7 @@ Public Class Stitches
         Stitch = TmpStitch
         ReDim Preserve Stitch(UBound(TmpStitch))
         TakeSnapshot(True)
+        UpdateBtons()
         LogCmd = True
         SaveToLog("StitchApply")
     End Sub
@@ -223,6 +224,7 @@ Public Class Stitches
             Stitch = TmpStitch
             ReDim Preserve Stitch(UBound(TmpStitch))
             TakeSnapshot(True)
+            UpdateBtons()
             Main.Cmd.Focus()
             AddStitchBton.Focus()
         End If
