@@ -144,6 +144,33 @@ Public Class LibraryTests
         Assert.True(WireBondExplorer.CCP.RunCCP("3DLREstimator"))
         Assert.True(View.WBSUisActive())
         Assert.Matches("Pad: 2 .*\s+Length: +[1-9]", IO.File.ReadAllText(Dir & "two_LR.doc"))
+        ' The window shows the report, and still does once its events have run.
+        Threading.Thread.Sleep(300) : Application.DoEvents()
+        Assert.Contains("Length:", Vars.WBSU.Vu.Text)
+        View.CCP("3DCancel")
+        WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
+    End Sub
+
+    ' Typed values stay when a later typed line reopens Wire Bond Setup after 3DOK; each accepted
+    ' line is logged once as typed, a refused one not; each press of Apply logs one plain line.
+    <Fact>
+    Public Sub TypedWireSetupKeptAfterOKAndLogged()
+        Dim Dir As String = SavedTwoWireProject("liqtest6")
+        Dim View As New V3DFunctions
+        If View.WBSUisActive() Then View.CCP("3DCancel")
+        IO.Directory.SetCurrentDirectory(WireBondExplorer.Functions.App_Path())
+        Vars.VLIQ.SetKmd(WireBondExplorer.My.MyProject.Forms.Main.KMD)
+        ReDim WireBondExplorer.CCP.CmdList(0)
+        Dim Lines As String() = {"3DBaseLoopHeight=Custom", "3DBaseLoopHeightValue=900", "3DOK", "3DBaseLoopHeight=Bogus", "3DLREstimator"}
+        For Each Kmd As String In Lines
+            WireBondExplorer.CCP.LogCmd = True
+            WireBondExplorer.CCP.RunCCP(Kmd)
+        Next
+        Assert.Matches("Base Loop Height: +900\.000", IO.File.ReadAllText(Dir & "two_LR.doc"))
+        Vars.WBSU.BtonApply.PerformClick()
+        Vars.WBSU.BtonApply.PerformClick()
+        Assert.Equal(Lines.Where(Function(L) Not L.EndsWith("Bogus")).Concat({"3DApply", "3DApply"}),
+                     WireBondExplorer.CCP.CmdList.Where(Function(L) L IsNot Nothing AndAlso L.StartsWith("3D") AndAlso L <> "3DWBSU"))
         View.CCP("3DCancel")
         WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
     End Sub

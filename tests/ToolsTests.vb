@@ -72,12 +72,18 @@ Public Class ToolsTests
         Assert.True(Typed("DefaultCancel"))
     End Sub
 
+    ' Apply changes the die, and a stitch on a moved die keeps its end on its pad; Cancel leaves it.
     <Fact>
     Public Sub ProjectPropApplyChangesTheDieAndCancelLeavesIt()
         LoadTwoDies()
+        Assert.True(Typed("AddStitch=2 1a"))
+        Assert.True(Typed("StitchOK"))
         Assert.True(Typed("DieWidth=U1 2600"))
         Assert.True(Typed("ProjectApply"))
         Assert.Equal(2600000L, Vars.Project.Die(0).W)
+        Assert.True(Typed("DieX=U2 500"))
+        Assert.True(Typed("ProjectApply"))
+        Assert.Equal({PadOf("1a").cbp.CX, PadOf("1a").cbp.CY}, {Vars.Stitch(0).cbp2x, Vars.Stitch(0).cbp2Y})
         Assert.True(Typed("DieHeight=U2 1200"))
         Assert.True(Typed("ProjectCancel"))
         Assert.Equal(1000000L, Vars.Project.Die(1).H)
@@ -132,8 +138,9 @@ Public Class ToolsTests
         For Each Pair As String In {"1 1b", "1a 2b", "1b 2b"}
             Assert.True(Typed("AddStitch=" & Pair))
         Next
-        Assert.True(Typed("StitchOK"))
+        ' The Stitch Manager stays open through the delete; its OK brings no stitch of U1 back.
         Assert.True(Typed("DeleteComponent=U1"))
+        Assert.True(Typed("StitchOK"))
         Assert.Equal(2, UBound(Vars.Stitch))
         Assert.Equal({0, 1, 1, 1}, {Vars.Stitch(0).cbp1Die, Vars.Stitch(0).cbp2Die, Vars.Stitch(1).cbp1Die, Vars.Stitch(1).cbp2Die})
         Assert.True(Typed("DeleteComponent=U2"))
@@ -288,18 +295,21 @@ Public Class ToolsTests
         Next
     End Sub
 
-    ' A script made of logged lines: the Stitch Manager opened, a stitch added and OKed, a zoom step.
+    ' A script made of logged lines: the Stitch Manager opened, a stitch added and OKed, a zoom step,
+    ' the Export LIQ window opened and cancelled.
     <Fact>
     Public Sub LoggedStitchAndZoomLinesRunAgainFromAKmd()
         LoadTwoDies()
         Dim Filn As String = Path.GetTempPath() & "ToolsStitch.kmd"
-        File.WriteAllLines(Filn, {"StitchTool", "StitchAutoApply=False", "AddStitch=2 1a", "StitchOK", "Zout"})
+        File.WriteAllLines(Filn, {"StitchTool", "StitchAutoApply=False", "AddStitch=2 1a", "StitchOK", "Zout",
+                                  "ExportLIQTool", "ExportLIQCancel"})
         Dim ZF As Single = Vars.ZF
         ReDim CCP.CmdList(0)
         Assert.True(Typed("Run=" & Filn))
         Assert.Equal(1, UBound(Vars.Stitch))
         Assert.Equal("1a", Vars.Stitch(0).cbp2Pin)
         Assert.Equal(ZF / 2, Vars.ZF)
+        Assert.False(WireBondExplorer.My.MyProject.Forms.ExportLIQShort.Visible)
         Assert.DoesNotContain(CCP.CmdList, Function(L) L IsNot Nothing AndAlso L.StartsWith("***ERROR"))
     End Sub
 

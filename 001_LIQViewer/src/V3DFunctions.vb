@@ -57,12 +57,14 @@ Public Class V3DFunctions
         LoadWBSU(AppPath & "WBSU.dat")
         WorkPath = IWorkPath
         AppPath = IAppPath
-        ' On a repeat call, Tick is not re-enabled and ProName is not updated.
+        ' On a repeat call, the shown values are not read back and ProName is not updated.
         If WBSUActive = False Then
             WBSU.Show()
             ' Load sets the flag on the first show only; a closed window is only hidden.
             WBSUActive = True
-            WBSU.Tick.Enabled = True
+            ' The shown values replace the reloaded file's at once, so a typed command that follows
+            ' uses them and a report it loads is not cleared afterwards.
+            WBSU.Tick_Tick(WBSU.Tick, EventArgs.Empty)
             ProName = ProjectName
         Else
             WBSU.BringToFront()

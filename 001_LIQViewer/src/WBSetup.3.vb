@@ -322,7 +322,7 @@ Partial Public Class WBSetup
         DataChanged = State
     End Sub
 
-    Private Sub Tick_Tick(sender As Object, e As System.EventArgs) Handles Tick.Tick
+    Friend Sub Tick_Tick(sender As Object, e As System.EventArgs) Handles Tick.Tick
         ' Disabled first so the timer acts as a one-shot, and each Enable gives a single
         ' UpdateVals.
         Tick.Enabled = False

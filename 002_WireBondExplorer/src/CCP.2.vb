@@ -313,8 +313,8 @@ nx0:
     End Function
     Private Function CCPExportLIQCancel() As Boolean
         On Error GoTo nx0
-        ' Cancel works only while Defaults is visible. An error returns False.
-        If Defaults.Visible = True Then ExportLIQShort.ExportLIQCancel() : Return True
+        ' Cancel works only while the Export LIQ window is visible. An error returns False.
+        If ExportLIQShort.Visible = True Then ExportLIQShort.ExportLIQCancel() : Return True
 nx0:
         Return False
     End Function

@@ -7,8 +7,8 @@ Partial Module CCP
     ''' rest, trimmed; Lst holds its space or comma separated tokens plus one empty trailing slot, so
     ''' "SelectCBP=1 2" gives {"1", "2", ""} and no argument gives {""}. "(x:y)" and "(x:y)-(x:y)"
     ''' fill x1, y1, x2, y2 in thousandths. Bool1 is True when the second token starts with T or Y.
-    ''' Nothing is logged here; the handler writes the command's line. An unknown keyword, a blank
-    ''' line or an error returns False.
+    ''' Nothing is logged here but an accepted 3D line; the handler writes the command's line. An
+    ''' unknown keyword, a blank line or an error returns False.
     ''' </summary>
     Public Function RunCCP(ByVal Line As String) As Boolean
         Dim Key As String
@@ -310,6 +310,8 @@ Partial Module CCP
                         Main.DoDoWireBondSetup()
                     End If
                     If UCase(Key) Like "3D*" Then RunCCP = View3D.CCP(Key & "=" & Params.Tail)
+                    ' The library logs nothing for a command it is sent, so an accepted line is logged here.
+                    If RunCCP Then LogCmd = True : SaveToLog(Line)
             End Select
             If RunCCP Then ClearCmdLine()
         Catch

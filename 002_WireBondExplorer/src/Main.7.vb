@@ -105,16 +105,7 @@ Partial Public Class Main
                     Next
                 End If
 
-                If Stitches.Visible Then
-                    ' With the stitch manager open, TmpStitch is set to a copy of the surviving
-                    ' stitches, or left empty when none remain, before its list is reloaded.
-                    ReDim TmpStitch(0)
-                    If UBound(Stitch) > 0 Then
-                        TmpStitch = Stitch
-                        ReDim Preserve TmpStitch(UBound(Stitch))
-                    End If
-                    Stitches.LoadList()
-                End If
+                If Stitches.Visible Then Stitches.SyncList()
             End If
         End If
 

@@ -136,7 +136,7 @@ Partial Public Class Main
         Dim command As String
         If KMD.Text = "" Then
         Else
-            Functions.SplitStr(KMD.Text, "=")
+            Functions.SplitStr(KMD.Text.TrimEnd(ControlChars.Cr, ControlChars.Lf), "=")
             command = UCase(Vars.Tmps(0))
             If command = "LOG" Then
                 CCP.LogCmd = True
@@ -171,6 +171,8 @@ Partial Public Class Main
             ElseIf command = "WBSETUP" Then
                 DoDoWireBondSetup()
             End If
+            ' Cleared, so the same line written again is a change and is handled again.
+            KMD.Text = ""
         End If
     End Sub
 

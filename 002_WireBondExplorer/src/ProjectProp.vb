@@ -364,11 +364,12 @@ SKIP1:
         ' removal.
         SaveToLog("DeleteComponent=" & CC)
 
-        ' The Assign window is reloaded only when it is open, so it stops showing the deleted
-        ' die's pads.
+        ' The Assign and Stitch Manager windows are reloaded only when they are open, so they stop
+        ' showing the deleted die's pads, and the Stitch Manager's copy stops holding its stitches.
         If Assign.Visible = True Then
             Assign.LoadAll()
         End If
+        If Stitches.Visible = True Then Stitches.SyncList()
         Return True
     End Function
 

@@ -61,6 +61,20 @@ Public Class Stitches
         Pad2.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' For the stitch manager left open while the stitches change outside it: TmpStitch is set to
+    ''' a copy of the surviving stitches, or left empty when none remain, before its list is
+    ''' reloaded.
+    ''' </summary>
+    Public Sub SyncList()
+        ReDim TmpStitch(0)
+        If UBound(Stitch) > 0 Then
+            TmpStitch = Stitch
+            ReDim Preserve TmpStitch(UBound(Stitch))
+        End If
+        LoadList()
+    End Sub
+
     Public Sub LoadList()
         Dim i As Integer = 0
         Dim stch As String = ""
