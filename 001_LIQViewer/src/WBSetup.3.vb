@@ -323,8 +323,8 @@ Partial Public Class WBSetup
     End Sub
 
     Friend Sub Tick_Tick(sender As Object, e As System.EventArgs) Handles Tick.Tick
-        ' Disabled first so the timer acts as a one-shot, and each Enable gives a single
-        ' UpdateVals.
+        ' ViewWBSetup calls this at once each time it shows the window; the timer stays disabled,
+        ' so each showing gives a single UpdateVals.
         Tick.Enabled = False
         UpdateVals()
         ForceUpdate = True
