@@ -171,7 +171,16 @@ Public Class LibraryTests
         Vars.WBSU.BtonApply.PerformClick()
         Assert.Equal(Lines.Where(Function(L) Not L.EndsWith("Bogus")).Concat({"3DApply", "3DApply"}),
                      WireBondExplorer.CCP.CmdList.Where(Function(L) L IsNot Nothing AndAlso L.StartsWith("3D") AndAlso L <> "3DWBSU"))
-        View.CCP("3DCancel")
+        ' Opened again while open, the window's applied values stay; after an OK, its close box logs.
+        For Each Kmd As String In {"3DBaseLoopHeightValue=700", "3DApply", "3DWBSU", "3DLREstimator"}
+            WireBondExplorer.CCP.LogCmd = True
+            WireBondExplorer.CCP.RunCCP(Kmd)
+        Next
+        Assert.Matches("Base Loop Height: +700\.000", IO.File.ReadAllText(Dir & "two_LR.doc"))
+        Vars.WBSU.BtonOK.PerformClick()
+        WireBondExplorer.CCP.RunCCP("3DWBSU")
+        Vars.WBSU.Close()
+        Assert.Equal("3DCancel", WireBondExplorer.CCP.CmdList.Last(Function(L) L IsNot Nothing AndAlso L.StartsWith("3D")))
         WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
     End Sub
 

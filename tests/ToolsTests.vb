@@ -72,7 +72,8 @@ Public Class ToolsTests
         Assert.True(Typed("DefaultCancel"))
     End Sub
 
-    ' Apply changes the die, and a stitch on a moved die keeps its end on its pad; Cancel leaves it.
+    ' Apply changes the die, and a stitch on a moved die keeps its end on its pad, also with wires
+    ' hidden; Cancel leaves it.
     <Fact>
     Public Sub ProjectPropApplyChangesTheDieAndCancelLeavesIt()
         LoadTwoDies()
@@ -84,6 +85,11 @@ Public Class ToolsTests
         Assert.True(Typed("DieX=U2 500"))
         Assert.True(Typed("ProjectApply"))
         Assert.Equal({PadOf("1a").cbp.CX, PadOf("1a").cbp.CY}, {Vars.Stitch(0).cbp2x, Vars.Stitch(0).cbp2Y})
+        Assert.True(Typed("Wires=False"))
+        Assert.True(Typed("DieX=U2 -500"))
+        Assert.True(Typed("ProjectApply"))
+        Assert.Equal({PadOf("1a").cbp.CX, PadOf("1a").cbp.CY}, {Vars.Stitch(0).cbp2x, Vars.Stitch(0).cbp2Y})
+        Assert.True(Typed("Wires=True"))
         Assert.True(Typed("DieHeight=U2 1200"))
         Assert.True(Typed("ProjectCancel"))
         Assert.Equal(1000000L, Vars.Project.Die(1).H)
@@ -103,7 +109,7 @@ Public Class ToolsTests
     End Sub
 
     ' Delete Component from the window, as its button does after Yes, and typed: the window
-    ' stays on the remaining die.
+    ' stays on the remaining die. A refused name keeps the selected die.
     <Fact>
     Public Sub DeleteComponentRemovesTheDieAndItsPads()
         Dim PP As ProjectProp = WireBondExplorer.My.MyProject.Forms.ProjectProp
@@ -112,6 +118,8 @@ Public Class ToolsTests
             If FromWindow Then
                 Assert.True(Typed("ProjectProperties"))
                 PP.ComponentList.SelectedIndex = 1
+                Assert.False(Typed("DeleteComponent=NOPE"))
+                Assert.Equal(1, PP.ComponentList.SelectedIndex)
                 Assert.True(PP.DeleteComponent())
             Else
                 Assert.True(Typed("DeleteComponent=U2"))
@@ -138,8 +146,14 @@ Public Class ToolsTests
         For Each Pair As String In {"1 1b", "1a 2b", "1b 2b"}
             Assert.True(Typed("AddStitch=" & Pair))
         Next
-        ' The Stitch Manager stays open through the delete; its OK brings no stitch of U1 back.
+        ' The Stitch Manager stays open through the delete; its pad boxes let go of U1's pad and
+        ' its OK brings no stitch of U1 back.
+        Dim SM As Stitches = WireBondExplorer.My.MyProject.Forms.Stitches
+        SM.Pad1.Text = "1a"
+        SM.Pad2.Text = "1"
         Assert.True(Typed("DeleteComponent=U1"))
+        Assert.Equal({"", ""}, {SM.Pad1.Text, SM.Pad2.Text})
+        Assert.False(SM.AddStitchBton.Enabled)
         Assert.True(Typed("StitchOK"))
         Assert.Equal(2, UBound(Vars.Stitch))
         Assert.Equal({0, 1, 1, 1}, {Vars.Stitch(0).cbp1Die, Vars.Stitch(0).cbp2Die, Vars.Stitch(1).cbp1Die, Vars.Stitch(1).cbp2Die})

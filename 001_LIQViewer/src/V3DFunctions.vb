@@ -54,10 +54,11 @@ Public Class V3DFunctions
     Public Sub ViewWBSetup(ByVal own As Object, ByVal IAppPath As String, ByVal IWorkPath As String, ByVal IW2W As Single, ByVal ProjectName As String)
         LoadLIQ(AppPath)
         W2W = IW2W
-        LoadWBSU(AppPath & "WBSU.dat")
+        ' On a repeat call, the working values are not reloaded from the file and ProName is not
+        ' updated.
+        If WBSUActive = False Then LoadWBSU(AppPath & "WBSU.dat")
         WorkPath = IWorkPath
         AppPath = IAppPath
-        ' On a repeat call, the shown values are not read back and ProName is not updated.
         If WBSUActive = False Then
             WBSU.Show()
             ' Load sets the flag on the first show only; a closed window is only hidden.

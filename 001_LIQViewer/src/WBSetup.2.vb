@@ -13,6 +13,10 @@ Partial Public Class WBSetup
         End If
         ForceUpdate = True
     End Sub
+    Private Sub WBSetup_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
+        ' A window shown again has not been closed by OK or Cancel, so its close box logs again.
+        If Visible Then Cancel3D = False
+    End Sub
     Private Sub WBSetup_Deactivate(sender As Object, e As System.EventArgs) Handles Me.Deactivate
         Dim MB As Long
         Dim Str As String

@@ -576,6 +576,9 @@ Err:
                 LogCmd = True
                 ' A failing command is logged and the run carries on with the next line.
                 If Not RunCCP(XC(i)) Then                                    'Run the Command
+                    ' ProgramExit has closed Main: leave at once, as typed ProgramExit does, so the
+                    ' program ends.
+                    If MainClose Then Return False
                     LogCmd = True
                     SaveToLog("***ERROR in Command " & XC(i))
                 End If

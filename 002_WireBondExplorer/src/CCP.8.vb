@@ -434,6 +434,7 @@ err_:
         Dim Val As Integer = 0
         Dim Log As Boolean
         Dim Comp As String
+        Dim Sel As Integer
 
         Log = LogCmd
         If Not ShowProjectProp() Then GoTo err_
@@ -442,6 +443,7 @@ err_:
 
         ' The list is rebuilt from Project.Die before matching, so the lookup sees the current
         ' dies rather than what the window last showed.
+        Sel = ProjectProp.ComponentList.SelectedIndex
         ProjectProp.ComponentList.Items.Clear()
         For Val = 0 To UBound(Project.Die) - 1
             ProjectProp.ComponentList.Items.Add(Project.Die(Val).Component)
@@ -457,6 +459,8 @@ err_:
             End If
         Next Val
 
+        ' A refused name leaves the die that was selected before the rebuild.
+        ProjectProp.ComponentList.SelectedIndex = Sel
         Return False
 
 L:

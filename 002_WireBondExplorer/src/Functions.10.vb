@@ -212,18 +212,18 @@ Partial Module Functions
         Dim T1, T2 As String
         T1 = "" : T2 = ""
 
+        ' Stitch points are absolute, with their die's offset already in them. The two ends can
+        ' be on different dies. They are taken again from the pads, drawn just before, so they
+        ' follow a die that was moved or turned, as the wires do, also while wires are hidden.
+        Stitch(S).cbp1x = GetPadX(Stitch(S).cbp1Pin) : Stitch(S).cbp1Y = GetPadY(Stitch(S).cbp1Pin)
+        Stitch(S).cbp2x = GetPadX(Stitch(S).cbp2Pin) : Stitch(S).cbp2Y = GetPadY(Stitch(S).cbp2Pin)
+        Stitch(S).cbp1Edg = GetPadEdge(Stitch(S).cbp1Pin) : Stitch(S).cbp2Edg = GetPadEdge(Stitch(S).cbp2Pin)
         ' Get X and Y Offsets.  (Can be 0 for both of they don't exists.
         If Project.Options.DDWires = True Then
             xd = (Stitch(S).cbp1xoff) / 1000
             yd = (Stitch(S).cbp1yoff) / 1000
             xU = (Stitch(S).cbp2xoff) / 1000
             yU = (Stitch(S).cbp2yoff) / 1000
-            ' Stitch points are absolute, with their die's offset already in them. The two ends can
-            ' be on different dies. They are taken again from the pads, drawn just before, so they
-            ' follow a die that was moved or turned, as the wires do.
-            Stitch(S).cbp1x = GetPadX(Stitch(S).cbp1Pin) : Stitch(S).cbp1Y = GetPadY(Stitch(S).cbp1Pin)
-            Stitch(S).cbp2x = GetPadX(Stitch(S).cbp2Pin) : Stitch(S).cbp2Y = GetPadY(Stitch(S).cbp2Pin)
-            Stitch(S).cbp1Edg = GetPadEdge(Stitch(S).cbp1Pin) : Stitch(S).cbp2Edg = GetPadEdge(Stitch(S).cbp2Pin)
             aCP1x = (Stitch(S).cBp1x)
             aCP1Y = (Stitch(S).cBp1y)
             aCP2x = (Stitch(S).cBp2x)

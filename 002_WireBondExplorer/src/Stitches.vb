@@ -63,8 +63,8 @@ Public Class Stitches
 
     ''' <summary>
     ''' For the stitch manager left open while the stitches change outside it: TmpStitch is set to
-    ''' a copy of the surviving stitches, or left empty when none remain, before its list is
-    ''' reloaded.
+    ''' a copy of the surviving stitches, or left empty when none remain, and the pad boxes are
+    ''' emptied as Load does, before its list is reloaded.
     ''' </summary>
     Public Sub SyncList()
         ReDim TmpStitch(0)
@@ -72,6 +72,8 @@ Public Class Stitches
             TmpStitch = Stitch
             ReDim Preserve TmpStitch(UBound(Stitch))
         End If
+        Pad1.Text = ""
+        Pad2.Text = ""
         LoadList()
     End Sub
 
