@@ -44,6 +44,19 @@ Public Class Stitches
     End Sub
 
     Private Sub Stitches_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        StitchClosedLogged = False
+        Me.Top = StitchLoc.Top
+        Me.Left = StitchLoc.Left
+
+        SyncList()
+    End Sub
+
+    ''' <summary>
+    ''' On Load, and for the stitch manager left open while the stitches change outside it:
+    ''' TmpStitch is set to a copy of the stitches, or left empty when there are none, and the pad
+    ''' boxes are emptied, before its list is reloaded.
+    ''' </summary>
+    Public Sub SyncList()
         ' An empty working copy is a single sentinel slot, UBound 0.
         ReDim TmpStitch(0) ' Create Default TmpStitch as "Empty" Stitch Array
         If UBound(Stitch) > 0 Then
@@ -51,26 +64,6 @@ Public Class Stitches
             ' ReDim Preserve gives TmpStitch its own array, so growing or shrinking it later does
             ' not resize Stitch.
             ReDim Preserve TmpStitch(UBound(Stitch)) ' Preserve TmpStitches Array up to Stitch Array limit
-        End If
-        StitchClosedLogged = False
-        Me.Top = StitchLoc.Top
-        Me.Left = StitchLoc.Left
-
-        LoadList()
-        Pad1.Text = ""
-        Pad2.Text = ""
-    End Sub
-
-    ''' <summary>
-    ''' For the stitch manager left open while the stitches change outside it: TmpStitch is set to
-    ''' a copy of the surviving stitches, or left empty when none remain, and the pad boxes are
-    ''' emptied as Load does, before its list is reloaded.
-    ''' </summary>
-    Public Sub SyncList()
-        ReDim TmpStitch(0)
-        If UBound(Stitch) > 0 Then
-            TmpStitch = Stitch
-            ReDim Preserve TmpStitch(UBound(Stitch))
         End If
         Pad1.Text = ""
         Pad2.Text = ""
