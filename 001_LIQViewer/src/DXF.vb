@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Imports System.Globalization
 Imports System.Windows.Forms.Application
 ''' <summary>
 ''' Form that runs the DXF export. The color constants are the numbers written after group code 62.
@@ -191,24 +192,32 @@ Public Class DXF
         ' Entity handles start at 2000 and header handles at 1000; the header draws only two, so
         ' the ranges stay apart.
         EntityHandle = 2000
-        SaveEntityBegin(obw)
-        SaveDie(obw)
-        SaveCBP(obw)
-        SaveDAP(obw)
-        SaveRings(obw)
-        SaveSBP(obw)
-        SaveWires(obw)
-        SaveEntityEnd(obw)
-        obw.Close()
-        obw.Dispose()
-        obw = New StreamWriter(FN)
-        HeaderHandle = 1000
-        SaveDXFHeader(obw)
-        obw.Close()
-        obw.Dispose()
+        ' DXF numbers take a point as the decimal separator, whatever the user's culture.
+        Dim UserCulture As CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Try
+            SaveEntityBegin(obw)
+            SaveDie(obw)
+            SaveCBP(obw)
+            SaveDAP(obw)
+            SaveRings(obw)
+            SaveSBP(obw)
+            SaveWires(obw)
+            SaveEntityEnd(obw)
+            obw.Close()
+            obw.Dispose()
+            obw = New StreamWriter(FN)
+            HeaderHandle = 1000
+            SaveDXFHeader(obw)
+        Finally
+            obw.Close()
+            obw.Dispose()
+            Threading.Thread.CurrentThread.CurrentCulture = UserCulture
+        End Try
         ' Appending after the header keeps the ENDSEC and EOF from SaveEntityEnd as the last lines
         ' of FN.
         File.AppendAllText(FN, File.ReadAllText(FN & "_ENT"), System.Text.Encoding.Default)
+        File.Delete(FN & "_ENT")
         Return True
     End Function
 
@@ -398,9 +407,9 @@ L0:
                     GoTo SkipRaster
                 End If
             End If
-            ' SBPh is shortened by SBPw only for RotatePad to read. Right after, PadDat(x) is
-            ' reassigned from TmpPad, which was taken before the change.
-            PadDat(x).SBPh = PadDat(x).SBPh - PadDat(x).SBPw
+            ' For shapes other than "R", SBPh is shortened by SBPw only for RotatePad to read. Right
+            ' after, PadDat(x) is reassigned from TmpPad, which was taken before the change.
+            If UCase(PadDat(x).SBPshape) <> "R" Then PadDat(x).SBPh = PadDat(x).SBPh - PadDat(x).SBPw
             RotatePad(x)
             PadDat(x) = TmpPad
             X1 = Tpad.x1
@@ -700,6 +709,7 @@ Dont:
         Dim Z4 As Double
         Dim idx As Integer
         Dim tmp As Integer
+        Dim Rising As Boolean
 
         ' UBound 0 means there are no entries; the loop also stops at UBound - 1.
         If UBound(DXFDapDat) = 0 Then Exit Function
@@ -765,6 +775,7 @@ Dont:
                     AddDXF3DFace(CStr(SX1), CStr(SY1), CStr(Z1), CStr(SX2), CStr(SY2), CStr(Z2), CStr(EX1), CStr(EY1), CStr(Z3), CStr(EX2), CStr(EY2), CStr(Z4), "ATTACH", cGray, obw)
                 End If
                 If Not DXFDapDat(tmp).SX = DXFDapDat(tmp).EX And Not DXFDapDat(tmp).SY = DXFDapDat(tmp).EY Then
+                    Rising = (DXFDapDat(tmp).SX < DXFDapDat(tmp).EX) = (DXFDapDat(tmp).SY < DXFDapDat(tmp).EY)
                     If DXFDapDat(tmp).SY < DXFDapDat(tmp).EY Then
                         Dig = DXFDapDat(tmp).SY
                         DXFDapDat(tmp).SY = DXFDapDat(tmp).EY
@@ -788,9 +799,9 @@ Dont:
                     Len = Math.Sqrt(Im ^ 2 + Im2 ^ 2)
                     X = Im / Len
                     Y = Im2 / Len
-                    ' True when SX and SY are non-zero with opposite signs; the two branches pair
+                    ' True when the strip as given falls from left to right; the two branches pair
                     ' the corners differently.
-                    If (DXFDapDat(tmp).SX > 0 And DXFDapDat(tmp).SY < 0) Or (DXFDapDat(tmp).SX < 0 And DXFDapDat(tmp).SY > 0) Then
+                    If Not Rising Then
                         ''draw rect\
                         SX1 = DXFDapDat(tmp).SX + DXFDapDat(tmp).Width / 2 * Y
                         SX2 = DXFDapDat(tmp).EX + DXFDapDat(tmp).Width / 2 * Y
@@ -1053,7 +1064,6 @@ Dont:
         Write2DXF("$VISRETAIN| 70|     1|  9", obw)
         Write2DXF("$PLINEGEN| 70|     0|  9", obw)
         Write2DXF("$PSLTSCALE| 70|     1|  9", obw)
-        Write2DXF("$PLINEWID| 40|1.0|  9", obw)
         ' The trailing "  0" here is the group code for the ENDSEC on the next line.
         Write2DXF("$INSUNITS| 70|    13|  0", obw)
         Write2DXF("ENDSEC|  0", obw)
