@@ -464,6 +464,7 @@ Module Vars
 		End If
 
 		Sr = New StreamReader(AP & "3D.liq")
+		Try
 		Do While Sr.Peek <> -1
 			S = Sr.ReadLine
 			If S = "" Then Continue Do
@@ -640,17 +641,19 @@ Module Vars
 				Case "DAP"
 					I = UBound(DapDat)
 					DapDat(I).Shape = UCase(LeftStr(tmpS2(1), 1))
-					' These fields go through implicit string-to-Double conversion, not CVD.
-					DapDat(I).SX = tmpS2(2)
-					DapDat(I).SY = tmpS2(3)
-					DapDat(I).EX = tmpS2(4)
-					DapDat(I).EY = tmpS2(5)
-					DapDat(I).Width = tmpS2(6)
+					' These fields go through CVD, like the other coordinates.
+					DapDat(I).SX = CVD(tmpS2(2))
+					DapDat(I).SY = CVD(tmpS2(3))
+					DapDat(I).EX = CVD(tmpS2(4))
+					DapDat(I).EY = CVD(tmpS2(5))
+					DapDat(I).Width = CVD(tmpS2(6))
 					ReDim Preserve DapDat(UBound(DapDat) + 1)
 			End Select
 		Loop
+		Finally
 		Sr.Close()
 		Sr.Dispose()
+		End Try
 
 		PicHeight = MaxHH * 2
 		PicWidth = MaxHW * 2
@@ -768,6 +771,7 @@ Module Vars
 		DataChanged = False
 
 		Sr = New StreamReader(FP)
+		Try
 		Do While Sr.Peek <> -1
 			S = Sr.ReadLine
 			If S = "" Then Continue Do
@@ -882,8 +886,10 @@ Module Vars
 				End If
 			End If
 		Loop
+		Finally
 		Sr.Close()
 		Sr.Dispose()
+		End Try
 
 
 	End Sub
@@ -917,10 +923,10 @@ Module Vars
 			With BW(I)
 				For J = 0 To UBound(.SegData) - 1
 					tmpD = U2CM(.SegData(J).sl)
-					' In STD, segments 0 to 3 (SIMPLE: segment 0) are summed into one rising leg.
+					' In STD, segments 0 to 3 (SIMPLE and COMPLEX: segment 0) are summed into one rising leg.
 					' That leg's self term uses the set loop height as h.
-					If (J <= 3 And UCase(ModelChecked) = "STD") Or (J = 0 And UCase(ModelChecked) = "SIMPLE") Then tmpD4 = tmpD4 + tmpD
-					If (J = 3 And UCase(ModelChecked) = "STD") Or (J = 0 And UCase(ModelChecked) = "SIMPLE") Then
+					If (J <= 3 And UCase(ModelChecked) = "STD") Or (J = 0 And UCase(ModelChecked) = "SIMPLE") Or (J = 0 And UCase(ModelChecked) = "COMPLEX") Then tmpD4 = tmpD4 + tmpD
+					If (J = 3 And UCase(ModelChecked) = "STD") Or (J = 0 And UCase(ModelChecked) = "SIMPLE") Or (J = 0 And UCase(ModelChecked) = "COMPLEX") Then
 						' Find Base for Top Side Pad and calculate length of part*2 * loge (2 * h/r)
 						tmpD3 = U2CM(SUBaseLoopHeight)
 						If .Stitch Or .Stack Then
@@ -934,7 +940,7 @@ Module Vars
 						.SegData(2).Ls = 0
 						tmpD6 = tmpL2
 					End If
-					If (J > 3 And UCase(ModelChecked) = "STD") Or (J > 0 And UCase(ModelChecked) = "SIMPLE") Then
+					If (J > 3 And UCase(ModelChecked) = "STD") Or (J > 0 And UCase(ModelChecked) = "SIMPLE") Or (J > 0 And UCase(ModelChecked) = "COMPLEX") Then
 						' Segment UBound - 2 (5 for 8 slots) has its length counted twice and ends
 						' the sum. Segment 6, which ends at the unset Wire(7), never gets a term.
 						If J = UBound(.SegData) - 2 Then tmpD = tmpD + U2CM(.SegData(J).sl)
@@ -1000,8 +1006,10 @@ Skip:
 		Dim Rac As Single
 		If nr = 0 Then Exit Sub
 
-		' Ptr is 0.075/√f, so 1 MHz gives 7.5E-05.
-		Ptr = 0.075 / Math.Sqrt(nr)
+		' Ptr is 0.075/√f metres, taken to microns to match D, so 1 MHz gives 75. A skin depth
+		' past the radius leaves the whole cross-section carrying the current.
+		Ptr = 0.075 / Math.Sqrt(nr) * 1000000
+		If Ptr > D / 2 Then Ptr = D / 2
 
 		' An unlisted material leaves P and Pw at 0, so Rac is 0 and Rdc divides by zero.
 		Select Case UCase(SUMaterial)
@@ -1019,8 +1027,9 @@ Skip:
 		A = (D ^ 2) * Math.PI / 4
 		For I = 0 To UBound(BW) - 1
 			L = BW(I).TLen
-			' Resistivity times length over the ring (D − Ptr)·π·Ptr.
-			Rac = (L * P) / (Math.PI * (D - Ptr) * Ptr)
+			' Resistivity times length over the ring (D − Ptr)·π·Ptr; P is in Ω·cm, so 10000 takes it to
+			' Ω·µm.
+			Rac = (L * P * 10000) / (Math.PI * (D - Ptr) * Ptr)
 			BW(I).TRac = Rac
 			Rdc = L / (Pw * A)
 			BW(I).TRdc = Rdc
@@ -1131,7 +1140,7 @@ Skip:
 		Dim I As Int64
 		Dim G As Int64
 		Dim H As Int64
-		Dim J As Int64
+		Dim J As Double
 		Dim K As Int64
 		Dim L As Int64
 		Dim P As Int64
@@ -1145,7 +1154,7 @@ Skip:
 		M = Minute(Tm)
 		I = Second(Tm)
 		If Y < 0 Then Y = Y + 1
-		' J is Int64, so this sum is rounded to a whole hour and F is a multiple of 1/24.
+		' J is Double, so minutes and seconds stay as a fraction of the hour in F.
 		J = J + (M / 60) + (I / 3600)
 
 		B = 1
