@@ -118,8 +118,8 @@ Public Class ViewLIQ
       Me.Left = DVLoc.Left
       Me.Width = DVLoc.Width
       Me.Height = DVLoc.Height
-      Me.TopMost = DVOnTop
     End If
+    Me.TopMost = DVOnTop
     UpdateDisp()
     If Me.Width < MinimumSize.Width Then Me.Width = MinimumSize.Width
     If Me.Height < MinimumSize.Height Then Me.Height = MinimumSize.Height
@@ -314,6 +314,7 @@ Public Class ViewLIQ
     Dim tdx As Integer = 0
     ' CompileAndExecute records the list and draws it in the same pass. Each call makes a new list
     ' and points m_Cube at it.
+    If m_Cube <> 0 Then GL.DeleteLists(m_Cube, 1)
     m_Cube = GL.GenLists(1)
     GL.NewList(m_Cube, ListMode.CompileAndExecute)
     ' The loops here stop at UBound - 1, so each data array carries one trailing element that is
@@ -400,9 +401,9 @@ Public Class ViewLIQ
           GoTo dbp1
         End If
       End If
-      ' Height is shortened by the width only to compute corners. TmpPad holds the unmodified pad
-      ' and is written back right after, so PadDat ends unchanged.
-      PadDat(x).SBPh -= PadDat(x).SBPw
+      ' For shapes other than "R", height is shortened by the width only to compute corners.
+      ' TmpPad holds the unmodified pad and is written back right after, so PadDat ends unchanged.
+      If UCase$(PadDat(x).SBPshape) <> "R" Then PadDat(x).SBPh -= PadDat(x).SBPw
       RotatePad(x)
       PadDat(x) = TmpPad
       tr1x = Tpad.x1 / ZSF
@@ -760,6 +761,7 @@ dbp1:
       End If
       If DapDat(x).SX <> DapDat(x).EX And DapDat(x).SY <> DapDat(x).EY Then
         Dim sx, sy As Double
+        Dim Rising As Boolean = (DapDat(x).SX < DapDat(x).EX) = (DapDat(x).SY < DapDat(x).EY)
         If DapDat(x).SX < DapDat(x).EX Then
           sx = -1
         Else
@@ -797,7 +799,7 @@ dbp1:
         ds = Math.Sqrt(ds2 ^ 2 + ds3 ^ 2)
         ic = ds2 / ds
         is1 = ds3 / ds
-        If (DapDat(x).SX > 0 And DapDat(x).SY < 0) Or (DapDat(x).SX < 0 And DapDat(x).SY > 0) Then
+        If Not Rising Then
           tx1 = (DapDat(x).SX + DapDat(x).Width / 2 * is1) / ZSF
           tx2 = (DapDat(x).EX + DapDat(x).Width / 2 * is1) / ZSF
           tx3 = (DapDat(x).EX - DapDat(x).Width / 2 * is1) / ZSF
