@@ -177,7 +177,7 @@ Partial Public Class WBSetup
             Val = CVS(DeltaV.Text)
             If Val < 1 Then DeltaV.Text = "1"
             ' The value is logged as the text set here.
-            If Val > 90 Then DeltaV.Text = "99"
+            If Val > 90 Then DeltaV.Text = "90"
             VLIQ.KMD.Text = "LOG=3DDelta=" & DeltaV.Text & vbNewLine
             DataChanged = True 'so autosave will work
             Call UpdateLables(False)
