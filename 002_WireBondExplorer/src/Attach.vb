@@ -69,6 +69,7 @@ Public Class Attach
         DieAttachMargin.Text = Format$(Project.Attach.Magin / 1000.0, "0.000")
         InnerRingAttachWidth.Text = Format$(Project.Attach.RingWidth / 1000.0, "0.000")
         InnerRingAttachCount.Text = Format$(Project.Attach.RingCount, "0")
+        UpdateEnable()
         UpdatePic()
     End Sub
 
@@ -122,7 +123,7 @@ Public Class Attach
         If DieAttachStyleNone.Checked = True Then Pic.Image = IL.Images.Item(15)
     End Sub
 
-    Private Sub DieAttachStyleNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleNone.KeyDown
+    Private Sub DieAttachStyleNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleNone.KeyUp
         ' Key value 32 is the space bar, which toggles a focused radio button.
         If e.KeyValue = 32 Then
             LogCmd = True
@@ -136,7 +137,7 @@ Public Class Attach
     End Sub
 
 
-    Private Sub DieAttachStyleSolid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleSolid.KeyDown
+    Private Sub DieAttachStyleSolid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleSolid.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachStyle=Solid")
@@ -170,7 +171,7 @@ Public Class Attach
         End If
     End Sub
 
-    Private Sub DieAttachStyleHatch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleHatch.KeyDown
+    Private Sub DieAttachStyleHatch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleHatch.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachStyle=Hatch")
@@ -433,7 +434,7 @@ Public Class Attach
         End If
     End Sub
 
-    Private Sub InnerRingAttachCorner_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachCorner.KeyDown
+    Private Sub InnerRingAttachCorner_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachCorner.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Corner")
@@ -451,7 +452,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachSide_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachSide.KeyDown
+    Private Sub InnerRingAttachSide_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachSide.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Side")
@@ -469,7 +470,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachBoth_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachBoth.KeyDown
+    Private Sub InnerRingAttachBoth_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachBoth.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Both")
@@ -487,7 +488,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachNone.KeyDown
+    Private Sub InnerRingAttachNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachNone.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=None")
