@@ -326,7 +326,7 @@ Err:
         If WireSelectMode Then
             TakeSnapshot(True)
             ' Len - 1 drops the trailing space left by the loop above.
-            SaveToLog("SelectCBPNet=" & LeftStr(Nets, Len(Nets) - 1))
+            SaveToLog("SelectWireNet=" & LeftStr(Nets, Len(Nets) - 1))
             Return True
         Else
 Err:
@@ -358,7 +358,7 @@ Err:
         Next
         If SBPSelectMode Then
             TakeSnapshot(True)
-            SaveToLog("SelectCBPNet=" & LeftStr(Nets, Len(Nets) - 1))
+            SaveToLog("SelectSBPNet=" & LeftStr(Nets, Len(Nets) - 1))
             Return True
         Else
 Err:
