@@ -83,8 +83,10 @@ BadProgramExit:
         'Loads a def file as the application defaults
         'used as: loadDefault [file]
         On Error GoTo BadLoadDefault
+        Dim t As Boolean = LogCmd
         LogCmd = False
         If CCPLoadDefaultFile() = True Then
+            LogCmd = t
             SaveToLog("LoadDefault=" & FILE_NAME)
             If Defaults.Visible = True Then
                 Defaults.ReadDefaults()
@@ -265,9 +267,6 @@ BadDefault:
         'Number=recently opened project
         On Error GoTo BadLoadProject
         Dim i As Integer = 0
-        If CurrentProject = "" Then
-            GoTo BadLoadProject
-        End If
         ' A parameter of 1-4 opens the recently opened project at index n-1.
         If Params.val = "1" Or Params.val = "2" Or Params.val = "3" Or Params.val = "4" Then
             FILE_NAME = Project.Projects(CVI(Params.val) - 1).Path
@@ -320,7 +319,7 @@ BadLoadProject:
             FILE_NAME = FILE_NAME & ".prj"
         Else
             If UCase(RightStr(FILE_NAME, 4)) <> ".PRJ" Then
-                FILE_NAME = LeftStr(FILE_NAME, i) & ".prj"
+                FILE_NAME = LeftStr(FILE_NAME, Len(FILE_NAME) - Len(Params.val) + i - 1) & ".prj"
             End If
         End If
         LogAsComment = False
@@ -386,7 +385,7 @@ BadSaveProject:
                 FILE_NAME = FILE_NAME & ".pinlist"
             Else
                 If UCase(RightStr(FILE_NAME, 8)) <> ".PINLIST" Then
-                    FILE_NAME = LeftStr(FILE_NAME, i) & ".pinlist"
+                    FILE_NAME = LeftStr(FILE_NAME, Len(FILE_NAME) - Len(Params.val) + i - 1) & ".pinlist"
                 End If
             End If
             If SavePinList(FILE_NAME, tier) = False Then GoTo badSave
@@ -460,7 +459,7 @@ BadPrint:
                 FILE_NAME = FILE_NAME & ".wrl"
             Else
                 If UCase(RightStr(FILE_NAME, 4)) <> ".WRL" Then
-                    FILE_NAME = LeftStr(FILE_NAME, i) & ".wrl"
+                    FILE_NAME = LeftStr(FILE_NAME, Len(FILE_NAME) - Len(Params.val) + i - 1) & ".wrl"
                 End If
             End If
             If SaveWireList(FILE_NAME) = False Then GoTo BadSaveWireList
@@ -538,7 +537,7 @@ bad:
                 FILE_NAME = FILE_NAME & ".liq"
             Else
                 If UCase(RightStr(FILE_NAME, 4)) <> ".LIQ" Then
-                    FILE_NAME = LeftStr(FILE_NAME, i) & ".liq"
+                    FILE_NAME = LeftStr(FILE_NAME, Len(FILE_NAME) - Len(Params.val) + i - 1) & ".liq"
                 End If
             End If
             If SaveLIQ(FILE_NAME, True) = False Then GoTo BadSaveLIQ
