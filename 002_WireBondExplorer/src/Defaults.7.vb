@@ -523,9 +523,9 @@ Partial Public Class Defaults
         If e.KeyValue = 32 Then
             LogCmd = True
             If OptMouseWheel.Checked Then
-                SaveToLog("MouseWheel=True")
-            Else
                 SaveToLog("MouseWheel=False")
+            Else
+                SaveToLog("MouseWheel=True")
             End If
         End If
     End Sub
@@ -622,9 +622,9 @@ Partial Public Class Defaults
         If e.KeyValue = 32 Then
             LogCmd = True
             If OptSound.Checked Then
-                SaveToLog("Sound=True")
-            Else
                 SaveToLog("Sound=False")
+            Else
+                SaveToLog("Sound=True")
             End If
         End If
     End Sub
