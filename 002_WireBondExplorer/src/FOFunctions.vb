@@ -1546,7 +1546,7 @@ Regroup:
                             GoTo EndError
                         End If
 
-                        If P2PDist < P2P(FOpad(Group).pad.sbp.Tier) Then
+                        If P2PDist < P2P(FOpad(GStart).pad.sbp.Tier) Then
                             For N = FORG(Group + 1).GStart To FORG(Group + 1).GEnd
                                 FOpad(N).Group = Group
                             Next
@@ -1573,7 +1573,7 @@ Regroup:
 
                         If FOpad(GStart).pad.sbp.Tier > FOpad(GEnd).pad.sbp.Tier Then
                             W2PDist = FOGetP2W(GEnd, GStart, True)
-                            If FOGetP2W(GEnd, GStart, True) < W2P(FOpad(Group).pad.sbp.Tier) Then
+                            If FOGetP2W(GEnd, GStart, True) < W2P(FOpad(GEnd).pad.sbp.Tier) Then
                                 For N = FORG(Group + 1).GStart To FORG(Group + 1).GEnd
                                     FOpad(N).Group = Group
                                 Next
@@ -1594,7 +1594,7 @@ Regroup:
                             End If
                         Else
                             W2PDist = FOGetP2W(GStart, GEnd, False)
-                            If FOGetP2W(GStart, GEnd, False) < W2P(FOpad(Group).pad.sbp.Tier) Then
+                            If FOGetP2W(GStart, GEnd, False) < W2P(FOpad(GStart).pad.sbp.Tier) Then
                                 For N = FORG(Group + 1).GStart To FORG(Group + 1).GEnd
                                     FOpad(N).Group = Group
                                 Next
