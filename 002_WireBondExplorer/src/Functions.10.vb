@@ -454,11 +454,10 @@ Partial Module Functions
         Dim D As Integer
         Dim qt As String
         ReDim Tmps(0)
-        qt = Trim$(S)
-
         While RightStr(S, 1) = vbCr Or RightStr(S, 1) = vbLf
             S = LeftStr(S, Len(S) - 1)
         End While
+        qt = Trim$(S)
 
         Do
             D = InStr(qt, Dlm)
