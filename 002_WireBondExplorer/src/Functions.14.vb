@@ -225,7 +225,7 @@ Partial Module Functions
         ' Each tier property below has four keys, one per tier, written in tier order 1 to 4. A
         ' new per-tier property needs four lines, and a fifth tier would need one more line per
         ' property.
-        fs.WriteLine("TIERPROPT1ENABLED= 1 Enabled")
+        fs.WriteLine("TIERPROPT1ENABLED=Tier 1 Enabled")
         fs.WriteLine("TIERPROPT2ENABLED=Tier 2 Enabled")
         fs.WriteLine("TIERPROPT3ENABLED=Tier 3 Enabled")
         fs.WriteLine("TIERPROPT4ENABLED=Tier 4 Enabled")
