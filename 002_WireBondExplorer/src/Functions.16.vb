@@ -139,8 +139,8 @@ Partial Module Functions
 							Case "INNERRINGATTACHWIDTH" : .TTip.SetToolTip(.InnerRingAttachWidth, TTip(I).Tip)
 							Case "INNERRINGATTACHCOUNT" : .TTip.SetToolTip(.InnerRingAttachCount, TTip(I).Tip)
 							Case "ATTACHAPPLY" : .TTip.SetToolTip(.ApplyBton, TTip(I).Tip)
-							Case "ATTACKOK" : .TTip.SetToolTip(.OKBton, TTip(I).Tip)
-							Case "ATTACKCANCEL" : .TTip.SetToolTip(.CancelBton, TTip(I).Tip)
+							Case "ATTACHOK", "ATTACKOK" : .TTip.SetToolTip(.OKBton, TTip(I).Tip)
+							Case "ATTACHCANCEL", "ATTACKCANCEL" : .TTip.SetToolTip(.CancelBton, TTip(I).Tip)
 						End Select
 					End If
 				End With
