@@ -171,17 +171,17 @@ Partial Module Functions
                                 .TTip.SetToolTip(.KeepOrder, TTip(I).Tip)
                             Case "FANOUTKEEPEDGES"
                                 .TTip.SetToolTip(.KeepEdges, TTip(I).Tip)
-                            Case "FANOUTEFFORT"
+                            Case "FANOUTEFFORT", "FANOUOTEFFORT"
                                 .TTip.SetToolTip(.Effort, TTip(I).Tip)
                             Case "FANOUTOVERRUN"
                                 .TTip.SetToolTip(.OverRun, TTip(I).Tip)
-                            Case "FANOUTPRECISION0"
+                            Case "FANOUTPRECISION0", "FANOUTRECISION0"
                                 .TTip.SetToolTip(.Precision0, TTip(I).Tip)
                             Case "FANOUTPRECISION00"
                                 .TTip.SetToolTip(.Precision00, TTip(I).Tip)
                             Case "FANOUTPRECISION000"
                                 .TTip.SetToolTip(.Precision000, TTip(I).Tip)
-                            Case "FANOUT"
+                            Case "FANOUTCKDRC"
                                 .TTip.SetToolTip(.CKDRC, TTip(I).Tip)
                             Case "FANOUTLOG"
                                 .TTip.SetToolTip(.Log, TTip(I).Tip)

@@ -323,15 +323,15 @@ Partial Module Functions
                             Case "FANOUTSELECTED" : .TTip.SetToolTip(.FOSelected, TTip(t).Tip)
                             Case "FANOUTKEEPORDER" : .TTip.SetToolTip(.FOKeepOrder, TTip(t).Tip)
                             Case "FANOUTKEEPEDGES" : .TTip.SetToolTip(.FOKeepEdges, TTip(t).Tip)
-                            Case "FANOUTEFFORT" : .TTip.SetToolTip(.FOEffort, TTip(t).Tip)
+                            Case "FANOUTEFFORT", "FANOUOTEFFORT" : .TTip.SetToolTip(.FOEffort, TTip(t).Tip)
                             Case "FANOUTOVERRUN" : .TTip.SetToolTip(.FOOverrun, TTip(t).Tip)
                             ' These keys count decimal places by zeros rather than by the control
                             ' suffix. For example, FANOUTPRECISION00 has two zeros and targets
                             ' FOPrecision1, which centres to 2 places.
-                            Case "FANOUTPRECISION0" : .TTip.SetToolTip(.FOPrecision0, TTip(t).Tip)
+                            Case "FANOUTPRECISION0", "FANOUTRECISION0" : .TTip.SetToolTip(.FOPrecision0, TTip(t).Tip)
                             Case "FANOUTPRECISION00" : .TTip.SetToolTip(.FOPrecision1, TTip(t).Tip)
                             Case "FANOUTPRECISION000" : .TTip.SetToolTip(.FOPrecision2, TTip(t).Tip)
-                            Case "FANOUT" : .TTip.SetToolTip(.FOCKDRC, TTip(t).Tip)
+                            Case "FANOUTCKDRC" : .TTip.SetToolTip(.FOCKDRC, TTip(t).Tip)
                             Case "FANOUTUNTANGLE" : .TTip.SetToolTip(.FOUntangle, TTip(t).Tip)
                             Case "DEFREFRESH" : .TTip.SetToolTip(.RefreshBton, TTip(t).Tip)
                             Case "DEFLOAD" : .TTip.SetToolTip(.LoadBton, TTip(t).Tip)
