@@ -132,8 +132,8 @@ Partial Module Functions
 				.TTip.SetToolTip(.Apply_Button, "Apply Changes to the Design")
 				.TTip.SetToolTip(.OK_Button, "Apply Changes to the Design and Close the Tool")
 				.TTip.SetToolTip(.Cancel_Button, "Cancel Current Operation and Close the Tool")
-				' This checkbox only appears in the enabled branch. Its tip is left unchanged when
-				' tips are turned off.
+				' This checkbox is also given a blank tip in the disabled branch when tips are
+				' turned off.
 				.TTip.SetToolTip(.WWMils2Microns, "Change the displayed Units for Wire Width in the Dialog box between Mils and Microns")
 			End With
 		Else
@@ -254,6 +254,7 @@ Partial Module Functions
 				.TTip.SetToolTip(.Apply_Button, "")
 				.TTip.SetToolTip(.OK_Button, "")
 				.TTip.SetToolTip(.Cancel_Button, "")
+				.TTip.SetToolTip(.WWMils2Microns, "")
 			End With
 		End If
 
@@ -312,7 +313,7 @@ Partial Module Functions
 							Case "TIERPROPT1POWER" : .TTip.SetToolTip(.T1Power, TTip(i).Tip)
 							Case "TIERPROPT2POWER" : .TTip.SetToolTip(.T2Power, TTip(i).Tip)
 							Case "TIERPROPT3POWER" : .TTip.SetToolTip(.T3Power, TTip(i).Tip)
-							Case "TIERPROPT4POWER" : .TTip.SetToolTip(.T4Power, TTip(i).Tip)
+							Case "TIERPROPT4POWER", "TIERPROPT4POWET" : .TTip.SetToolTip(.T4Power, TTip(i).Tip)
 
 							Case "TIERPROPT1GROUND" : .TTip.SetToolTip(.T1Ground, TTip(i).Tip)
 							Case "TIERPROPT2GROUND" : .TTip.SetToolTip(.T2Ground, TTip(i).Tip)
