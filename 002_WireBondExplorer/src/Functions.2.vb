@@ -112,7 +112,7 @@ ReadError:
         Dim mbt As String = "LIQ File Import Errror"
         Dim ErrorLevel As Integer
         fn = filn
-        ReadLIQShort = True
+        ReadLIQShort = False
 
         ReDim Pad(0)
         ReDim Project.Die(0)
@@ -158,7 +158,8 @@ ReadError:
         ErrMsg = ErrMsg & vbCrLf & "Reloading previous project."
         MsgBox(ErrMsg, mbs, mbt)
         LoadProject(CP)
-        Return False
+        ReadLIQShort = False
+        GoTo CloseOut
 
     End Function
     ''' <summary>
@@ -466,6 +467,7 @@ NextLine:
                         End If
                     End If
                 Next
+                GoTo NextLine
 Found:
                 With Pad(k)
                     .wire.cbpIndex = Tmps(1)
@@ -547,6 +549,7 @@ NextLine:
                         End If
                     End If
                 Next
+                GoTo NextLine
 Found:
                 With Pad(k).sbp
                     .X = CVL(Tmps(4))
