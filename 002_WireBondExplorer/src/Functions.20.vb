@@ -97,12 +97,15 @@ Partial Module Functions
     Sub TakeSnapshot(ByVal All As Boolean)
         ' The full drawing goes into an offscreen bitmap that becomes the control's image, so it
         ' stays as the background behind later direct drawing.
-        Dim bmp As New Bitmap(Main.DP.Width, Main.DP.Height) : myGraphics = Graphics.FromImage(bmp) ' create a Bitmap image
-        DrawAll() : Main.DP.Image = bmp
+        Dim oldImg As Image = Main.DP.Image
+        Dim bmp As New Bitmap(Main.DP.Width, Main.DP.Height) ' create a Bitmap image
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
+        myGraphics = Graphics.FromImage(bmp)
+        DrawAll() : Main.DP.Image = bmp : If oldImg IsNot Nothing Then oldImg.Dispose()
         If All Then DrawAllSelected()
         ' Drawing is pointed back at the window only after the selection is painted into the
         ' bitmap. Boxes and lines drawn after this go on top of the snapshot without changing it.
-        myGraphics = Graphics.FromHwnd(Main.DP.Handle) : Snap = True
+        myGraphics.Dispose() : myGraphics = Graphics.FromHwnd(Main.DP.Handle) : Snap = True
     End Sub
     Sub DrawAllSelected()
         Dim Indx As Integer, Typ As String
