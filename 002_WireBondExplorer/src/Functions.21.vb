@@ -317,6 +317,7 @@ Partial Module Functions
                 Exit Sub
             End If
         Next
+        If I > 3 Then I = 0
         Wd = (((Project.Die(0).W - Project.Attach.StylWidth) / 2000) + (Project.Attach.Magin / 1000)) * ZF
         Ht = (((Project.Die(0).H - Project.Attach.StylWidth) / 2000) + (Project.Attach.Magin / 1000)) * ZF
         ' Uses Dist without PadH, so corner links end at the ring band's inner edge.
@@ -551,6 +552,7 @@ Partial Module Functions
         Dim sy As Single = height / bitmapToResize.Height
         g.ScaleTransform(sx, sy)
         g.DrawImage(bitmapToResize, 0, 0)
+        g.Dispose()
         Return result
     End Function
 
