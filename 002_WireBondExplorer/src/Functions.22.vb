@@ -243,7 +243,7 @@ Cont_:
         Numer1 = (p3 - p1) * (Y1 - p2) - (p4 - p2) * (X1 - p1)
         Numer2 = (X2 - X1) * (Y1 - p2) - (Y2 - Y1) * (X1 - p1)
         If Denom = 0 Then
-            Return False 'wires are parralel
+            GoTo NextEdge_ 'wires are parralel
         End If
         'Wires intersect
         Ua = Numer1 / Denom
@@ -251,6 +251,7 @@ Cont_:
         If (Ua >= 0 And Ua <= 1 And Ub >= 0 And Ub <= 1) Then
             Return True
         End If
+NextEdge_:
         I += 1
         If I = 1 Then GoTo Line_1
         If I = 2 Then GoTo Line_2
@@ -335,7 +336,7 @@ Cont_:
         sw.WriteLine("Output - Net List Statistics - " & GetName(filn))
         sw.WriteLine("Created - " & Format(Now, "Short Date") & " " & Format(Now, "Long Time"))
         sw.WriteLine("*")
-        sw.WriteLine("*Input Net List - " & GetName(filn) & "wrl")
+        sw.WriteLine("*Input Net List - " & GetFiln(Project.Files.NLFiln))
         sw.WriteLine("*Created - " & Project.Files.NLDateTime)
         sw.WriteLine("*")
         sw.WriteLine(StrDup(80, "*"))
@@ -431,7 +432,7 @@ Cont_:
         Array.Sort(Arr)
         ReDim NLL(0 To UBound(Arr))
         For n1 = 0 To UBound(Arr)
-            cn = CVI(RightStr(Trim(Arr(n1)), 4))
+            cn = CVI(LeftStr(RightStr(Trim(Arr(n1)), 5), 4))
             p1 = cn
             NLL(n1).Die = Pad(cn).cbp.dieID
             NLL(n1).CBP = Pad(cn).cbp.Pin
