@@ -22,6 +22,7 @@ Partial Module Functions
 		
 		If File.Exists(INIpath) = True Then
 			Sr = New StreamReader(INIpath)
+			Try
 			Do While Sr.Peek <> -1
 				temp = Sr.ReadLine
 				If temp = "" Then Continue Do
@@ -131,8 +132,10 @@ Partial Module Functions
 						StitchLoc.Height = CVI(Tmps(4))
 				End Select
 			Loop 
+			Finally
             Sr.Close()
             Sr.Dispose()
+			End Try
 			' set the text on the file list
 			UpdateFL()
 		Else
