@@ -270,6 +270,7 @@ Partial Module Functions
         Ds.Dispose()
         Return True
 SPLerr:
+        If Ds IsNot Nothing Then Ds.Close()
         Return False
     End Function
 
@@ -314,9 +315,9 @@ SPLerr:
                     End If
                 ElseIf E = "B" Then
                     If XY = "X" Then
-                        RXY = Pad(P).cbp.Y
+                        RXY = -Pad(P).cbp.Y
                     Else
-                        RXY = -Pad(P).cbp.X
+                        RXY = Pad(P).cbp.X
                     End If
                 ElseIf E = "T" Then
                     If XY = "X" Then
@@ -389,6 +390,9 @@ SPLerr:
 
         Return True
 SLiqerr:
+        If F IsNot Nothing Then F.Close()
+        If Fx IsNot Nothing Then Fx.Close()
+        If Not EDWinNos Then If File.Exists(filn & "Xrf") Then Kill(filn & "Xrf")
         Return False
     End Function
 
@@ -422,20 +426,23 @@ SLiqerr:
             If MaxNetLen < 7 Then MaxNetLen = 7
         End If
 
-        SaveLIQHeader(F, Fx, filn)
-        SaveLIQDie(F)
-        If CBP Then SaveLIQCBP(F)
-        If SBP Then SaveLIQSBP(F, Fx)
-        If Wires Then SaveLIQWires(filn, F)
-        ' Stitches are written only when wires are selected and Stitch has more than one element.
-        If UBound(Stitch) > 0 Then
-            If Wires Then SaveLIQStitches(F)
-        End If
-        If Rings Then SaveLIQRings(F)
-        If Attach Then SaveLIQDieAttach(F)
-        F.WriteLine("* ")
-        F.WriteLine("[End LIQ]")
-        F.Close() : F.Dispose() : Fx.Close() : Fx.Dispose()
+        Try
+            SaveLIQHeader(F, Fx, filn)
+            SaveLIQDie(F)
+            If CBP Then SaveLIQCBP(F)
+            If SBP Then SaveLIQSBP(F, Fx)
+            If Wires Then SaveLIQWires(filn, F)
+            ' Stitches are written only when wires are selected and Stitch has more than one element.
+            If UBound(Stitch) > 0 Then
+                If Wires Then SaveLIQStitches(F)
+            End If
+            If Rings Then SaveLIQRings(F)
+            If Attach Then SaveLIQDieAttach(F)
+            F.WriteLine("* ")
+            F.WriteLine("[End LIQ]")
+        Finally
+            F.Close() : F.Dispose() : Fx.Close() : Fx.Dispose()
+        End Try
         If Not EDWinNos Then If File.Exists(filn & "Xrf") Then Kill(filn & "Xrf")
         Zall()
         Return True
