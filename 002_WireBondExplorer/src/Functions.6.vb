@@ -179,9 +179,9 @@ Partial Module Functions
                 Ymin = -Ymax
                 If Not Project.Options.DDDieOrigin Then
                     Xmin = Xmin + DW / 1000
-                    Ymax = Ymax + DW / 1000
+                    Ymax = Ymax + DH / 1000
                     Xmax = Xmax + DW / 1000
-                    Ymin = Ymin + DW / 1000
+                    Ymin = Ymin + DH / 1000
                 End If
 
                 strTmp2 = strTmp2 & RightStr("                " & Format(Xmin, "0.000"), 16)
@@ -206,9 +206,9 @@ Partial Module Functions
                 Ymin = -Ymax
                 If Not Project.Options.DDDieOrigin Then
                     Xmin = Xmin + DW / 1000
-                    Ymax = Ymax + DW / 1000
+                    Ymax = Ymax + DH / 1000
                     Xmax = Xmax + DW / 1000
-                    Ymin = Ymin + DW / 1000
+                    Ymin = Ymin + DH / 1000
                 End If
 
                 '   left
