@@ -113,6 +113,7 @@ Partial Module Functions
 
         ' Stops one short of UBound, so the last Stitch element is never written.
         For xi = 0 To UBound(Stitch) - 1
+            di = 0 : gi = 0 : ei = 0 : ii = 0
             For mi = 0 To UBound(Pad) - 1
                 ' A pad matches on pin name and on the component of its die, not on the die index.
                 ' Pads on two dies of the same component can therefore match.
@@ -170,6 +171,9 @@ Partial Module Functions
             ' GetPtr matches on pin name alone and returns the first pad with that pin on any die.
             ' Name, component and Z come from that pad.
             npi = GetPtr(Stitch(xi).cbp1Pin)
+            If npi = -1 Then
+                Continue For
+            End If
             lie = lie & LeftStr(Pad(npi).cbp.Pin & "           ", 8)
             id = Pad(npi).cbp.dieID
             lie = lie & LeftStr(Project.Die(id).Component & "        ", 8)
