@@ -35,8 +35,8 @@ Partial Module Functions
                     If UBound(Pad) - 1 < 1000 Then
                         ' Sums of pad widths and heights are scaled by the pad count. FH = 12000
                         ' with UBound(Pad) = 101 gives 12000 / 2000 / 200 = 0.03. With UBound(Pad)
-                        ' = 1 the divisor is zero and the result is infinite, not an error.
-                        FontHeight = FH / 2000 / ((UBound(Pad) - 1) * 2)
+                        ' = 1 the pad count is taken as 2, so the divisor is not zero.
+                        FontHeight = FH / 2000 / (System.Math.Max(UBound(Pad) - 1, 1) * 2)
                     Else
                         FontHeight = FH / 3000 / ((UBound(Pad) - 1) * 2)
                     End If
@@ -327,7 +327,7 @@ Partial Module Functions
 
         If UBound(Project.Die) > 0 Then
             If UBound(Pad) - 1 < 1000 Then
-                FontHeight = MaxX / 2000 / ((UBound(Pad) - 1) * 2)
+                FontHeight = MaxX / 2000 / (System.Math.Max(UBound(Pad) - 1, 1) * 2)
             Else
                 FontHeight = MaxX / 3000 / ((UBound(Pad) - 1) * 2)
             End If

@@ -61,6 +61,7 @@ Partial Module Functions
         Escape()
         If System.IO.File.Exists(filn) = True Then
             Dim MyReader As New System.IO.StreamReader(filn)
+            Try
             ' Each list starts with one empty slot. A record fills the last slot and then grows
             ' the array, so UBound always equals the record count and the top slot stays blank.
             ReDim Project.Die(0)
@@ -86,7 +87,7 @@ Partial Module Functions
                     ' Record tags are case-insensitive. Unknown tags are ignored.
                     Select Case UCase(Tmps(0))
                         Case "FILES"
-                            If CVI(Tmps(1)) <> 0 Then
+                            If Tmps(1) <> "0" Then
                                 Project.Files.NLFiln = Tmps(1)
                                 Project.Files.NLDateTime = Tmps(2)
                             End If
@@ -213,14 +214,18 @@ Partial Module Functions
 
                 End If
             End While
+            Finally
+                MyReader.Close()
+            End Try
 
-            ' Font size is set only when at least one DIE line was read.
-            If UBound(Project.Die) > 0 Then
+            ' Font size is set only when at least one DIE line and one CBP line were read. With one
+            ' pad, the count minus one is taken as 1, so the divisor is not zero.
+            If UBound(Project.Die) > 0 And UBound(Pad) > 0 Then
                 ' UBound(Pad) is the pad count, so this tests count minus one. For example, 3 pads
                 ' each W=100, H=60 give y=480 and 480/2000/((3-1)*2)=0.06. Dividing by 3000 gives
                 ' smaller text for larger layouts.
                 If UBound(Pad) - 1 < 1000 Then
-                    FontHeight = y / 2000 / ((UBound(Pad) - 1) * 2)
+                    FontHeight = y / 2000 / (System.Math.Max(UBound(Pad) - 1, 1) * 2)
                 Else
                     FontHeight = y / 3000 / ((UBound(Pad) - 1) * 2)
                 End If
