@@ -268,7 +268,6 @@ Partial Module Functions
                 Else
                     DrawWire(W, Pad(W).cbp.Edge)
                 End If
-                DrawWire(W, Pad(W).cbp.Edge)
             End If
 10:
         Next
@@ -414,7 +413,7 @@ Partial Module Functions
         tx = -MyGraphics.MeasureString(pin, MyFont).Width / 2
         ty = -MyGraphics.MeasureString(pin, MyFont).Height / 2
         MyGraphics.TranslateTransform(cX, cY)
-        MyGraphics.DrawString(pin, MyFont, Brushes.White, tx, ty)
+        MyGraphics.DrawString(pin, MyFont, If(PrintFlag, Brushes.Black, Brushes.White), tx, ty)
         MyGraphics.ResetTransform()
 100:
         Exit Sub
