@@ -578,6 +578,7 @@ NoPoint:
                 myGraphics.FillEllipse(bBrush, Px1, Py1, Pw, Pw)
             End If
             bBrush.Dispose()
+            SBPpen.Dispose()
         Else
             Px1 = (Pad(PP).sbp.SX / 1000) * ZF + ZXoff
             Py1 = -((Pad(PP).sbp.SY / 1000) * ZF) + ZYoff
@@ -624,11 +625,11 @@ NoPoint:
                 ElseIf ndy < cndx And ndy < dndx And ndy < ndx Then
                     ed = "B"
                 Else
-                    ' Without a single nearest edge, the first equal pair wins: left/top gives L,
+                    ' Without a single nearest edge, the nearest equal pair wins: left/top gives L,
                     ' left/bottom B, right/top T, right/bottom R. Otherwise the edge stays empty.
-                    If dndx = ndx Then
+                    If dndx = ndx And dndx <= cndx Then
                         ed = "L"
-                    ElseIf dndx = ndy Then
+                    ElseIf dndx = ndy And dndx <= cndx Then
                         ed = "B"
                     ElseIf cndx = ndx Then
                         ed = "T"
