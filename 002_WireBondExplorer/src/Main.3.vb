@@ -14,6 +14,7 @@ Partial Public Class Main
         Dim PSB As Integer = PDoc1.DefaultPageSettings.Margins.Bottom
         Dim s As String = ""
         Dim Fnt As New Font("Arial", 18, FontStyle.Bold)
+        Dim Fnt10 As New Font("Arial", 10, FontStyle.Bold)
         Dim ITL As Integer = 0
         Dim cswp As Integer
         Dim PH As Integer = 0
@@ -57,54 +58,54 @@ Partial Public Class Main
         Dim sz As Size = TextRenderer.MeasureText(s, Fnt)
         cswp = (SH + 200) / 2
         ITL = cswp - sz.Width / 2
-        e.Graphics.DrawString(s, New Font("Arial", 18, FontStyle.Bold), Brushes.Black, ITL, 50)
+        e.Graphics.DrawString(s, Fnt, Brushes.Black, ITL, 50)
 
         s = "Component Name"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 750)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 750)
         s = "= " & Project.Die(0).Component
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 750)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 750)
 
         s = "Part Name"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 770)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 770)
         s = "= " & Project.Die(0).Part
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 770)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 770)
 
         s = "Die Width (X)"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 790)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 790)
         s = "= " & Format((Project.Die(0).W / 1000), "")
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 790)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 790)
 
         s = "Die Height (Y)"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 810)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 810)
         s = "= " & Format((Project.Die(0).H / 1000), "")
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 810)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 810)
 
         s = "Die Thickness (Z)"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 830)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 830)
         s = "= " & Format((Project.Die(0).T / 1000), "")
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 830)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 830)
 
         s = "Back Bias"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 850)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 850)
         s = "= " & Project.Die(0).BB
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 850)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 850)
 
         ' Extra columns cover Die(1) to Die(UBound - 1). Each sits 125 units (1000 \ 8) right of
         ' the previous one, so Die(1) starts at x = 375.
         If UBound(Project.Die) > 1 Then
             For i = 1 To UBound(Project.Die) - 1
                 s = Project.Die(i).Component
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 750)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 750)
                 s = Project.Die(i).Part
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 770)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 770)
                 s = Format((Project.Die(i).W / 1000), "")
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 790)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 790)
                 s = Format((Project.Die(i).H / 1000), "")
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 810)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 810)
                 s = Format((Project.Die(i).T / 1000), "")
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 830)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 830)
                 s = Project.Die(i).BB
-                e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250 + (i * (1000 \ 8)), 850)
+                e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250 + (i * (1000 \ 8)), 850)
             Next
         End If
 
@@ -127,9 +128,9 @@ Partial Public Class Main
         menw = menw + (Project.Tiers(cst).PadH / 1000)
 cst1:
         s = "Footprint Width"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 880)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 880)
         s = "= " & Format(menw, "0.000") & " microns"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 880)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 880)
         ' Footprint Height = Die Height + ((2 * Tier Dist) + (2 * Bulge)) + Pad Height
         menh = Project.Die(0).H / 1000
         If cst = -1 Then GoTo cst2
@@ -140,16 +141,16 @@ cst1:
         menh = menh + (Project.Tiers(cst).PadH / 1000)
 cst2:
         s = "Footprint Height"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 900)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 900)
         s = "= " & Format(menh, "0.000") & " microns"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 900)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 900)
 
         ' Example: 2.38 x 2.38 / 1000 = 0.00566.
         mena = menh * menw / 1000
         s = "Footprint Area"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 100, 920)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 100, 920)
         s = "= " & Format(mena, "0.000") & " mm"
-        e.Graphics.DrawString(s, New Font("Arial", 10, FontStyle.Bold), Brushes.Black, 250, 920)
+        e.Graphics.DrawString(s, Fnt10, Brushes.Black, 250, 920)
         ' Ht + 100 is the bottom edge of the drawn image, which SaveToFile uses to place its data
         ' block.
         If PrintMode > 0 Then SaveToFile(rat, (Ht) + 100, menh, menw, mena) ' vf height width area
@@ -172,9 +173,13 @@ cst2:
         End Select
 
         ' The handler sets PrintErr to True, so callers can check it after printing.
+        Fnt.Dispose() : Fnt10.Dispose()
         PrintErr = False : Exit Sub
 PrintErr:
         PrintErr = True
+        ' An error before the fonts are made leaves them Nothing.
+        If Fnt IsNot Nothing Then Fnt.Dispose()
+        If Fnt10 IsNot Nothing Then Fnt10.Dispose()
     End Sub
 
     Sub SaveToFile(ByVal ZF As Single, ByVal IB As Integer, _
