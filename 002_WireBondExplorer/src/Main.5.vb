@@ -615,7 +615,7 @@ Replace_with_nothing:
     End Sub
 
     Private Sub NavWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavWindow.Click
-        Vars.ZS = Vars.ZoomState
+        If Vars.ZoomState <> 1 And Vars.ZoomState <> 2 Then Vars.ZS = Vars.ZoomState
         If Vars.ZoomState = 1 Or Vars.ZoomState = 2 Then
             Vars.ZoomState = 0
             DP.Cursor = Cursors.Default
@@ -795,7 +795,7 @@ Replace_with_nothing:
     End Sub
 
     Private Sub NavPan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles NavPan.Click
-        Vars.ZS = Vars.ZoomState
+        If Vars.ZoomState <> 5 Then Vars.ZS = Vars.ZoomState
         If Vars.ZoomState = 5 Then
             Vars.ZoomState = 0
             DP.Cursor = Cursors.Default
