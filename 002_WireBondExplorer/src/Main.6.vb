@@ -679,6 +679,8 @@ Partial Public Class Main
                 LogCmd = True
                 If LeftStr(Cmd.Text, 1) = "!" Then
                     If Cmd.Text = "!" Then                                                           'No number
+                        If Log.Items.Count = 0 Then Exit Sub
+                        Cmd.Text = GetCmd(Log.Items(Log.Items.Count - 1).ToString)
                         If UCase(LeftStr(Cmd.Text, 6)) = "***RUN" Then Cmd.Text = RightStr(Cmd.Text, Len(Cmd.Text) - 3)
                     Else
                         ' The text after "!" goes through CVI and is used as a zero-based index
