@@ -464,6 +464,8 @@ Partial Public Class Main
         Return True
 PrintProjectErr:
         PrintFlag = False
+        DP.BackColor = Color.Black
+        TakeSnapshot(True)
         PrintErr = False
         Return False
     End Function
@@ -598,9 +600,9 @@ PrintProjectErr:
             Zall()
             WRL = SaveTEMPProject(tmp)
             If WRL = "" Then
-                tmp = GetPath(tmp) & "TEMP.prj"
+                WRL = GetPath(tmp) & "TEMP.prj"
                 LogAsComment = True
-                SaveProject(tmp)
+                SaveProject(WRL)
                 LogAsComment = False
             End If
         End If
