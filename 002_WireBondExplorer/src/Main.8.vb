@@ -197,7 +197,9 @@ Partial Public Class Main
                 ' Cancelling returns before LogCmd is set, so nothing is logged.
                 If .ShowDialog() = DialogResult.Cancel Then Exit Sub
                 CCP.LogCmd = True
-                SaveWireBondFiles(.FileName)
+                If Not SaveWireBondFiles(.FileName) Then
+                    MsgBox("The wire bond files could not be saved.", MsgBoxStyle.Exclamation, "Save Wire Bond Files")
+                End If
             End With
         End If
     End Sub
@@ -226,14 +228,14 @@ Partial Public Class Main
         If folder = "\" Then
             folder = Vars.WorkPath
         End If
-        pos = InStr(baseName, "_LLC")
-        If pos > 0 Then
+        pos = InStrRev(baseName, "_LLC")
+        If pos > 0 AndAlso pos = Len(baseName) - 3 Then
             ' Cuts the last four characters, which are "_LLC" when the base name ends with that
             ' suffix. This way both output names are built from one stem.
             baseName = Functions.LeftStr(baseName, Len(baseName) - 4)
         Else
-            pos = InStr(baseName, "_CNTR")
-            If pos > 0 Then
+            pos = InStrRev(baseName, "_CNTR")
+            If pos > 0 AndAlso pos = Len(baseName) - 4 Then
                 baseName = Functions.LeftStr(baseName, Len(baseName) - 5)
             End If
         End If
