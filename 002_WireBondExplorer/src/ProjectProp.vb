@@ -162,7 +162,7 @@ Public Class ProjectProp
         Else
             l = ComponentList.SelectedIndex
             Part.Text = Project.Die(l).Part
-            If Project.Die(l).PinList <> "" Then PinList.Text = Project.Die(l).PinList
+            PinList.Text = Project.Die(l).PinList
             ID.Text = Format(Project.Die(l).ID)
             DieHeight.Text = L2S(Project.Die(l).H)
             DieWidth.Text = L2S(Project.Die(l).W)
@@ -342,15 +342,12 @@ Public Class ProjectProp
 SKIP1:
         Next i
 
-        ' Each pad's dieID is renumbered to the position of its old id in the sorted SortedID
-        ' list. For example, if dies 0, 1 and 2 had pads and die 1 is deleted, the list is "0","2"
-        ' and pads on die 2 become die 1.
+        ' Each pad on a die after the deleted one has its dieID lowered by one, so it follows its
+        ' die in Project.Die. For example, if die 1 is deleted, pads on die 2 become die 1.
         For i = 0 To UBound(Pad) - 1
-            For j = 0 To SortedID.Items.Count - 1
-                If CVI(SortedID.Items.Item(j).ToString) = Pad(i).cbp.dieID Then
-                    Pad(i).cbp.dieID = j
-                End If
-            Next j
+            If Pad(i).cbp.dieID > CCid Then
+                Pad(i).cbp.dieID -= 1
+            End If
         Next i
         ' The stitches' die indexes move down with the dies after the deleted one.
         For i = 0 To UBound(Stitch) - 1
