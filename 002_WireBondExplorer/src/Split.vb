@@ -5,6 +5,10 @@ Public Class Split
     Dim Pin As String = ""
     Dim pcnt As Integer = 0
     Dim OK As Boolean = False
+    Dim Snapshot As Boolean = False
+    ' The state that Cancel returns to: taken when the form opens and on Apply or OK, not on each
+    ' activation, since the Split and Join buttons leave the form before they change Pad.
+    Dim RevertPad() As padData
 
     Private Sub Split_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         SplitSetUp()
@@ -26,8 +30,8 @@ Public Class Split
             LogCmd = True
             SaveToLog("SplitCancel")
             SplitClosedLogged = False
-            Pad = TmpPad
-            ReDim Preserve Pad(UBound(TmpPad))
+            Pad = RevertPad
+            ReDim Preserve Pad(UBound(RevertPad))
             ClearCmdLine()
         End If
     End Sub
@@ -52,6 +56,11 @@ Public Class Split
         ' ReDim Preserve allocates a new array, so TmpPad stops sharing Pad's array and can serve
         ' as the revert point.
         ReDim Preserve TmpPad(UBound(Pad))
+        If Snapshot = False Then
+            RevertPad = Pad
+            ReDim Preserve RevertPad(UBound(Pad))
+            Snapshot = True
+        End If
         SplitClosedLogged = False
         Top = SplitLoc.Top
         Left = SplitLoc.Left
@@ -96,8 +105,8 @@ Public Class Split
         LogCmd = True
         SaveToLog("SplitCancel")
         SplitClosedLogged = True
-        Pad = TmpPad
-        ReDim Preserve Pad(UBound(TmpPad))
+        Pad = RevertPad
+        ReDim Preserve Pad(UBound(RevertPad))
         Close()
     End Sub
 
@@ -260,6 +269,8 @@ JoinAgane:
 
         TmpPad = Pad
         ReDim Preserve TmpPad(UBound(Pad))
+        RevertPad = Pad
+        ReDim Preserve RevertPad(UBound(Pad))
         LogCmd = True
         SaveToLog("SplitOK")
         SplitClosedLogged = True
@@ -280,6 +291,8 @@ JoinAgane:
         ' The current layout becomes the state that Cancel returns to.
         TmpPad = Pad
         ReDim Preserve TmpPad(UBound(Pad))
+        RevertPad = Pad
+        ReDim Preserve RevertPad(UBound(Pad))
         LogCmd = True
         SaveToLog("SplitApply")
 
