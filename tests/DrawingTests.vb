@@ -19,10 +19,14 @@ Public Class DrawingTests
         Return -1
     End Function
 
+    ' Also with the die attach's corner links shown while no tier is active.
     <Fact>
     Public Sub RefreshAllDrawsPadsAndFillsSelectList()
         LoadTwoDies()
         Assert.True(CCP.RunCCP("SelectCBP=1 2a"))
+        Project.Options.DDDieAttach = True
+        Project.Attach.Styl = "Solid"
+        Project.Attach.RingAttach = "Corner"
         Functions.RefreshAll()
         Assert.Equal(2, UBound(SelectList))
         For i As Integer = 0 To UBound(Pad) - 1

@@ -124,12 +124,18 @@ Public Class FileJobsTests
     Public Sub ProjectSavedOpenedAndKeptInTheRecentList()
         TwoDies()
         Dim Before As String = Snap(True)
+        Vars.Project.Files.NLFiln = O & "two.wrl"
         Assert.True(CCP.RunCCP("SaveProject=" & O & "two.prj"))
         M.FileNew(False)
-        Vars.CurrentProject = Functions.App_Path()
+        Vars.Project.Files.NLFiln = ""
         Assert.True(CCP.RunCCP("LoadProject=" & O & "two.prj"))
         Assert.Equal(Before, Snap(True))
         Assert.Equal(O & "two.prj", Vars.CurrentProject)
+        Assert.Equal(O & "two.wrl", Vars.Project.Files.NLFiln)
+        ' A bare name with another extension is saved as a project beside the open one.
+        Assert.True(CCP.RunCCP("SaveProject=again.txt"))
+        Assert.True(File.Exists(O & "again.prj"))
+        Assert.True(CCP.RunCCP("LoadProject=" & O & "two.prj"))
         Assert.Equal(O & "two.prj", Vars.Project.Projects(0).Path)
         ' The recent list goes through WBE.ini, as at exit and the next start.
         Functions.SaveINI()
@@ -143,6 +149,13 @@ Public Class FileJobsTests
         TwoDies()
         Dim Before As String = Snap(False)
         Assert.True(CCP.RunCCP("SaveLIQ=" & O & "two.liq"))
+        ' A wire or substrate pad line whose pin no pad has is passed over.
+        Dim Liq As List(Of String) = File.ReadAllLines(O & "two.liq").ToList()
+        For Each Tag As String In {"WB  1 ", "SBP  1 "}
+            Dim At As Integer = Liq.FindIndex(Function(L) L.StartsWith(Tag))
+            Liq.Insert(At + 1, Liq(At).Replace(Tag, Tag.Replace("1", "ZZ")).Replace("0.000 ", "7.000 "))
+        Next
+        File.WriteAllLines(O & "two.liq", Liq)
         M.FileNew(False)
         Assert.True(CCP.RunCCP("LoadLIQ=" & O & "two.liq"))
         ' Back bias of die 0 included: its "* Back Bias" line was skipped as a comment.
@@ -204,6 +217,10 @@ Public Class FileJobsTests
         Assert.True(CCP.RunCCP("LoadPinlist=" & O & "b.pinlist"))
         Vars.Project.Tiers(0).Active = True
         Assert.Equal(Before, Snap(True))
+        ' A die turned 90 degrees turns every pad alike: 4 at (0, -700) goes to (700, 0).
+        Vars.Project.Die(0).Rot = 90000
+        Assert.True(CCP.RunCCP("SavePinlist=1 " & O & "turned.pinlist"))
+        Assert.Matches("^4 .* 700\.000 +0\.000 ", File.ReadAllLines(O & "turned.pinlist").First(Function(L) L.StartsWith("4 ")))
     End Sub
 
     <Fact>
@@ -241,6 +258,11 @@ Public Class FileJobsTests
         ReDim Vars.Stitch(0)
         Assert.True(CCP.RunCCP("SaveLIQ=" & O & "nopads.liq"))
         Assert.Contains("LIQ_COMPONENT U2", File.ReadAllText(O & "nopads.liq"))
+        ' A stitch whose pads are gone is left out, and the rest of the file is still written.
+        ReDim Vars.Stitch(1)
+        Vars.Stitch(0).cbp1Pin = "4" : Vars.Stitch(0).cbp2Pin = "2a"
+        Assert.True(CCP.RunCCP("SaveLIQ=" & O & "nopads.liq"))
+        Assert.Contains("[End LIQ]", File.ReadAllText(O & "nopads.liq"))
     End Sub
 
     <Fact>
@@ -263,6 +285,9 @@ Public Class FileJobsTests
         Assert.Equal("SaveWireBondFiles=" & O & "two", LastLogged())
         Assert.Contains("NETA  -- U2 --", File.ReadAllText(O & "two_CNTR.wbp"))
         Assert.True(File.Exists(O & "two_LLC.wbp"))
+        ' "_LLC" inside the name is kept.
+        Assert.True(M.SaveWireBondFiles(O & "my_LLCx.wbp"))
+        Assert.True(File.Exists(O & "my_LLCx_LLC.wbp"))
     End Sub
 
     <Fact>

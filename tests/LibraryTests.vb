@@ -147,6 +147,17 @@ Public Class LibraryTests
         ' The window shows the report, and still does once its events have run.
         Threading.Thread.Sleep(300) : Application.DoEvents()
         Assert.Contains("Length:", Vars.WBSU.Vu.Text)
+        ' At 1 MHz the skin depth passes a 1 mil wire's radius, so AC is about DC; the complex model
+        ' gives each wire a self inductance.
+        For Each Kmd As String In {"3DMaterial=AU", "3DDiameter=1", "3DFrequency=MHZ", "3DFrequencyValue=1", "3DModel=Complex", "3DApply"}
+            Assert.True(View.CCP(Kmd), Kmd)
+        Next
+        Assert.True(WireBondExplorer.CCP.RunCCP("3DLREstimator"))
+        Dim Report As String = IO.File.ReadAllText(Dir & "two_LR.doc")
+        Dim Ohms As Double() = Text.RegularExpressions.Regex.Matches(Report, "Resistance [DA]C: +(\S+)").
+            Cast(Of Text.RegularExpressions.Match).Select(Function(R) CDbl(R.Groups(1).Value)).ToArray()
+        Assert.InRange(Ohms(1) / Ohms(0), 1.0, 1.3)
+        Assert.DoesNotMatch("Inductance Self: +0\.000 ", Report)
         View.CCP("3DCancel")
         WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
     End Sub
@@ -202,11 +213,20 @@ Public Class LibraryTests
             "WB  1       U1   -900.000    0.000   0.000   0.000  A1   -1550.000    0.000   0.000   0.000   200.000   0.000",
             "WB  2       U1      0.000  700.000   0.000   0.000  A2       0.000 1300.000   0.000   0.000   200.000   0.000",
             "WB  1a      U2   -450.000    0.000   0.000   0.000  B1   -1550.000  300.000   0.000   0.000   350.000   0.000",
-            "STCH  2a      U2   450.000   0.000   0.000   0.000  2       U1   0.000   700.000   0.000   0.000   350.000   200.000"})
+            "STCH  2a      U2   450.000   0.000   0.000   0.000  2       U1   0.000   700.000   0.000   0.000   350.000   200.000",
+            "DAP  Line  -1000.000  -500.000  1000.000  500.000  50.000"})
         Dim View As New V3DFunctions
         Vars.VLIQ.SetKmd(New TextBox)
         Vars.BW = Nothing
-        View.DoExportDXF(Dir, Dir, 1, "T", Dir & "t.dxf")
+        ' Written on a machine whose culture has a decimal comma.
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            View.DoExportDXF(Dir, Dir, 1, "T", Dir & "t.dxf")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Assert.False(IO.File.Exists(Dir & "t.dxf_ENT"))
 
         Dim Lines As String() = IO.File.ReadAllLines(Dir & "t.dxf")
         Dim Layers As New List(Of String)
@@ -218,6 +238,11 @@ Public Class LibraryTests
         Assert.Equal(4, Layers.Where(Function(L) L.StartsWith("POLYLINE")).Count)
         Assert.Contains("*WB*  Die: U2  CBP: 2a  Type: Signal  NetName: NETB", Lines)
         Assert.Equal("EOF", Lines.Last)
+        Assert.DoesNotContain(Lines, Function(L) Text.RegularExpressions.Regex.IsMatch(L, "^-?\d+,\d+$"))
+        ' The rising attach strip keeps its slope: its lowest corner is at its left end.
+        Dim Face As Integer = Enumerable.Range(0, Lines.Length - 4).First(Function(i) Lines(i) = "3DFACE" And Lines(i + 4) = "ATTACH")
+        Dim Corners = Enumerable.Range(0, 4).Select(Function(c) New PointF(CSng(Lines(Array.IndexOf(Lines, " 1" & c, Face) + 1)), CSng(Lines(Array.IndexOf(Lines, " 2" & c, Face) + 1))))
+        Assert.True(Corners.OrderBy(Function(P) P.Y).First().X < 0)
     End Sub
 
 End Class

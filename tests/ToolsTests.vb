@@ -6,7 +6,8 @@ Imports WireBondExplorer
 Public Class ToolsTests
 
     ' Two dies (U1 with six pads, U2 with two), loaded through the typed command, with Tier 1 made
-    ' active through the Defaults window and no pad on a tier yet.
+    ' active through the Defaults window and no pad on a tier yet. A third die's pin list (U3, pins
+    ' 1 and 2) is written beside them.
     Private Sub LoadTwoDies()
         Program.Start()
         Dim Dir As String = Path.GetTempPath()
@@ -20,6 +21,9 @@ Public Class ToolsTests
             "DIE HEIGHT 1000", "DIE THICKNESS 150", "ORIGIN Center", "BACK BIAS NC",
             "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET",
             "1 50 50 -450 0 B1 Signal NETA", "2 50 50 450 0 B2 Signal NETB"})
+        File.WriteAllLines(Dir & "ToolsC.pinlist", {"COMPONENT U3", "PART CHIPC", "DIE WIDTH 800",
+            "DIE HEIGHT 800", "DIE THICKNESS 100", "ORIGIN Center", "BACK BIAS NC",
+            "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET", "1 50 50 -350 0 C1 Signal NETA", "2 50 50 350 0 C2 Signal NETB"})
         Functions.ClearDB()
         ReDim Vars.Stitch(0)
         Assert.True(Typed("LoadPinList=" & Dir & "ToolsA.pinlist"))
@@ -93,6 +97,15 @@ Public Class ToolsTests
         Assert.True(Typed("DieHeight=U2 1200"))
         Assert.True(Typed("ProjectCancel"))
         Assert.Equal(1000000L, Vars.Project.Die(1).H)
+        ' A die without a pin list shows none after another die, so Apply gives it none.
+        Vars.Project.Die(1).PinList = ""
+        Dim PP As ProjectProp = WireBondExplorer.My.MyProject.Forms.ProjectProp
+        Assert.True(Typed("ProjectProperties"))
+        PP.ComponentList.SelectedIndex = 0
+        PP.ComponentList.SelectedIndex = 1
+        Assert.True(Typed("ProjectApply"))
+        Assert.Equal("", Vars.Project.Die(1).PinList)
+        Assert.True(Typed("ProjectCancel"))
     End Sub
 
     <Fact>
@@ -130,6 +143,13 @@ Public Class ToolsTests
             Assert.True(PP.Visible)
             Assert.Equal("U1", PP.ComponentList.Text)
         Next
+        ' With U1 left without pads, deleting U2 keeps U3's pads on U3.
+        LoadTwoDies()
+        Assert.True(Typed("LoadPinList=" & Path.GetTempPath() & "ToolsC.pinlist"))
+        Vars.Pad = Vars.Pad.Where(Function(P, i) i = UBound(Vars.Pad) OrElse P.cbp.dieID <> 0).ToArray()
+        Assert.True(Typed("DeleteComponent=U2"))
+        Assert.Equal("U3", Vars.Project.Die(1).Component)
+        Assert.Equal({1, 1}, Vars.Pad.Take(UBound(Vars.Pad)).Select(Function(P) P.cbp.dieID))
         Assert.True(Typed("ProjectCancel"))
     End Sub
 
@@ -138,9 +158,6 @@ Public Class ToolsTests
     <Fact>
     Public Sub DeleteComponentRenumbersTheRemainingStitches()
         LoadTwoDies()
-        File.WriteAllLines(Path.GetTempPath() & "ToolsC.pinlist", {"COMPONENT U3", "PART CHIPC", "DIE WIDTH 800",
-            "DIE HEIGHT 800", "DIE THICKNESS 100", "ORIGIN Center", "BACK BIAS NC",
-            "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET", "1 50 50 -350 0 C1 Signal NETA", "2 50 50 350 0 C2 Signal NETB"})
         Assert.True(Typed("LoadPinList=" & Path.GetTempPath() & "ToolsC.pinlist"))
         Assert.True(Typed("StitchAutoApply=True"))
         For Each Pair As String In {"1 1b", "1a 2b", "1b 2b"}
@@ -338,6 +355,11 @@ Public Class ToolsTests
             Assert.Equal(V, M.TbFillPads.Checked)
             Assert.Equal("FillPads=" & V, LastLogged())
         Next
+        ' "!" and Enter in the command box runs the last logged line again.
+        Vars.Project.Options.DDFill = False
+        M.Cmd.Text = "!"
+        M.GetType().GetMethod("Cmd_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(M, {M.Cmd, New KeyEventArgs(Keys.Enter)})
+        Assert.True(Vars.Project.Options.DDFill)
         ' Tool Tips from the menu item, both ways: the button follows and the tips follow.
         Dim Click = M.GetType().GetMethod("DoToolTips_MouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Dim Was As Boolean = Vars.Project.Options.DDToolTips
