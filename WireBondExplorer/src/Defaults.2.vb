@@ -1,4 +1,0 @@
-Partial Public Class Defaults
-    Inherits System.Windows.Forms.Form
-
-End Class
