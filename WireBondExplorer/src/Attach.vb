@@ -123,7 +123,7 @@ Public Class Attach
         If DieAttachStyleNone.Checked = True Then Pic.Image = IL.Images.Item(15)
     End Sub
 
-    Private Sub DieAttachStyleNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleNone.KeyUp
+    Private Sub DieAttachStyleNone_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleNone.KeyUp
         ' Key value 32 is the space bar, which toggles a focused radio button.
         If e.KeyValue = 32 Then
             LogCmd = True
@@ -137,7 +137,7 @@ Public Class Attach
     End Sub
 
 
-    Private Sub DieAttachStyleSolid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleSolid.KeyUp
+    Private Sub DieAttachStyleSolid_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleSolid.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachStyle=Solid")
@@ -171,7 +171,7 @@ Public Class Attach
         End If
     End Sub
 
-    Private Sub DieAttachStyleHatch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleHatch.KeyUp
+    Private Sub DieAttachStyleHatch_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleHatch.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachStyle=Hatch")
@@ -434,7 +434,7 @@ Public Class Attach
         End If
     End Sub
 
-    Private Sub InnerRingAttachCorner_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachCorner.KeyUp
+    Private Sub InnerRingAttachCorner_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachCorner.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Corner")
@@ -452,7 +452,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachSide_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachSide.KeyUp
+    Private Sub InnerRingAttachSide_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachSide.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Side")
@@ -470,7 +470,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachBoth_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachBoth.KeyUp
+    Private Sub InnerRingAttachBoth_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachBoth.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=Both")
@@ -488,7 +488,7 @@ Public Class Attach
         UpdateEnable()
     End Sub
 
-    Private Sub InnerRingAttachNone_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachNone.KeyUp
+    Private Sub InnerRingAttachNone_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachNone.KeyUp
         If e.KeyValue = 32 Then
             LogCmd = True
             SaveToLog("AttachPoint=None")
