@@ -555,7 +555,7 @@ cont:       Abort.Visible = False
     ''' This handler is bound to T3W2P.LostFocus and pairs with T3W2P_GotFocus, so it logs a tier 3
     ''' W2P change.
     ''' </summary>
-    Private Sub T4W3P_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles T3W2P.LostFocus
+    Private Sub T3W2P_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles T3W2P.LostFocus
         If T3W2P.Text <> InValue Then
             T3W2P.Text = FormatString(T3W2P.Text)
             LogCmd = True
