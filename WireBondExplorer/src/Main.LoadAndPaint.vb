@@ -228,15 +228,15 @@ Partial Public Class Main
         ' CurrentProject is captured before the database is cleared and passed to ReadLIQ.
         Dim temp As String = CurrentProject
         If UBound(Project.Die) > 0 Then
-            Dim Php As Long
+            Dim Answer As Long
             Dim Mess As String
             Dim Title As String = "New"
             Dim Style As Long = vbExclamation + vbYesNo
             Mess = "This will clear the databaase. Do you want to continue?"
-            Php = MsgBox(Mess, Style, Title)
+            Answer = MsgBox(Mess, Style, Title)
             ' The prompt only appears when dies are loaded. Answering No returns an empty string
             ' and leaves everything untouched.
-            If Php = vbNo Then Return ""
+            If Answer = vbNo Then Return ""
         End If
         Escape()
         LoadDefaults()
@@ -269,13 +269,13 @@ Partial Public Class Main
         Dim temp As String = CurrentProject
         If prompt Then
             If UBound(Project.Die) > 0 Then
-                Dim Php As Long
+                Dim Answer As Long
                 Dim Mess As String
                 Dim Title As String = "New"
                 Dim Style As Long = vbExclamation + vbYesNo
                 Mess = "This will clear the databaase. Do you want to continue?"
-                Php = MsgBox(Mess, Style, Title)
-                If Php = vbNo Then Return ""
+                Answer = MsgBox(Mess, Style, Title)
+                If Answer = vbNo Then Return ""
             End If
         End If
         Escape()
@@ -309,13 +309,13 @@ Partial Public Class Main
         Dim temp As String = CurrentProject
         If prompt Then
             If UBound(Project.Die) > 0 Then
-                Dim Php As Long
+                Dim Answer As Long
                 Dim Mess As String
                 Dim Title As String = "New"
                 Dim Style As Long = vbExclamation + vbYesNo
                 Mess = "This will clear the databaase. Do you want to continue?"
-                Php = MsgBox(Mess, Style, Title)
-                If Php = vbNo Then Return ""
+                Answer = MsgBox(Mess, Style, Title)
+                If Answer = vbNo Then Return ""
             End If
         End If
         Escape()
