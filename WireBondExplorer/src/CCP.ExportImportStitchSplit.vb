@@ -321,7 +321,6 @@ nx0:
     Private Function CCPImportLIQ() As Boolean
         Dim Path As String
         Dim SaveCurrentProject = CurrentProject
-        Dim NoLog As Boolean = False
         ' Logging is off during the read, so only the ImportLIQ line below is logged.
         LogCmd = False
         If Params.Tail = "" Then Return False
@@ -336,7 +335,7 @@ nx0:
         Call SaveToLog("ImportLIQ=" & Params.Tail)
         ' SaveProject runs with LogCmd False and LogAsComment True. LogAsComment is reset
         ' afterwards.
-        LogCmd = NoLog
+        LogCmd = False
         LogAsComment = True
         Call SaveProject(Path)
         LogAsComment = False
