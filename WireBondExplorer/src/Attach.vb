@@ -124,8 +124,8 @@ Public Class Attach
     End Sub
 
     Private Sub DieAttachStyleNone_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleNone.KeyUp
-        ' Key value 32 is the space bar, which toggles a focused radio button.
-        If e.KeyValue = 32 Then
+        ' The space bar toggles a focused radio button.
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachStyle=None")
             UpdateEnable()
@@ -138,7 +138,7 @@ Public Class Attach
 
 
     Private Sub DieAttachStyleSolid_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleSolid.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachStyle=Solid")
             UpdateEnable()
@@ -172,7 +172,7 @@ Public Class Attach
     End Sub
 
     Private Sub DieAttachStyleHatch_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DieAttachStyleHatch.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachStyle=Hatch")
             UpdateEnable()
@@ -312,7 +312,7 @@ Public Class Attach
     End Sub
 
     Private Sub OrthoAttachPoint_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles OrthoAttachPoint.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPointStyle=Ortho")
             UpdateEnable()
@@ -325,7 +325,7 @@ Public Class Attach
     End Sub
 
     Private Sub AngleAttachPoint_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles AngleAttachPoint.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPointStyle=Radial")
             UpdateEnable()
@@ -435,7 +435,7 @@ Public Class Attach
     End Sub
 
     Private Sub InnerRingAttachCorner_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachCorner.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPoint=Corner")
             UpdateEnable()
@@ -453,7 +453,7 @@ Public Class Attach
     End Sub
 
     Private Sub InnerRingAttachSide_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachSide.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPoint=Side")
             UpdateEnable()
@@ -471,7 +471,7 @@ Public Class Attach
     End Sub
 
     Private Sub InnerRingAttachBoth_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachBoth.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPoint=Both")
             UpdateEnable()
@@ -489,7 +489,7 @@ Public Class Attach
     End Sub
 
     Private Sub InnerRingAttachNone_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles InnerRingAttachNone.KeyUp
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("AttachPoint=None")
             UpdateEnable()

@@ -43,7 +43,7 @@ Partial Public Class Defaults
     ''' so the logged value never needs to be inverted.
     ''' </summary>
     Private Sub RingOrtho_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingOrtho.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPointStyle=Ortho")
         End If
@@ -57,7 +57,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultAttachPointStyle=Ortho")
     End Sub
     Private Sub RingRadial_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingRadial.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPointStyle=Radial")
         End If
@@ -71,7 +71,7 @@ Partial Public Class Defaults
     ''' written under DefaultAttachPointStyle, so the two radio groups keep separate log keys.
     ''' </summary>
     Private Sub RingCorner_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingCorner.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPoint=Corner")
         End If
@@ -81,7 +81,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultAttachPoint=Corner")
     End Sub
     Private Sub RingSide_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingSide.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPoint=Side")
         End If
@@ -91,7 +91,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultAttachPoint=Side")
     End Sub
     Private Sub RingBoth_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingBoth.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPoint=Both")
         End If
@@ -101,7 +101,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultAttachPoint=Both")
     End Sub
     Private Sub RingNone_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles RingNone.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultAttachPoint=None")
         End If
@@ -153,7 +153,7 @@ Partial Public Class Defaults
     ''' state, so the logged value is the opposite of Checked.
     ''' </summary>
     Private Sub FOClear_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOClear.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             ' Checked = True here means the box is about to become False.
             If FOClear.Checked Then
@@ -176,7 +176,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOCenter_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOCenter.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOCenter.Checked Then
                 SaveToLog("DefaultFanoutCenterGroups=False")
@@ -194,7 +194,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOKeepGroups_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOKeepGroups.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOKeepGroups.Checked Then
                 SaveToLog("DefaultFanoutKeepGroups=False")
@@ -212,7 +212,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOPushPull_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOPushPull.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOPushPull.Checked Then
                 SaveToLog("DefaultFanoutPushPull=False")
@@ -230,7 +230,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOLeft_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOLeft.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOLeft.Checked Then
                 SaveToLog("DefaultFanoutLeft=False")
@@ -248,7 +248,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOBottom_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOBottom.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOBottom.Checked Then
                 SaveToLog("DefaultFanoutBottom=False")
@@ -266,7 +266,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOTop_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOTop.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOTop.Checked Then
                 SaveToLog("DefaultFanoutTop=False")
@@ -288,7 +288,7 @@ Partial Public Class Defaults
     ''' DefaultFanout key.
     ''' </summary>
     Private Sub FOAll_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOAll.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultFanout=All")
         End If
@@ -298,7 +298,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultFanout=All")
     End Sub
     Private Sub FOSelected_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOSelected.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultFanout=Selected")
         End If
@@ -308,7 +308,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultFanout=Selected")
     End Sub
     Private Sub FOKeepOrder_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOKeepOrder.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOKeepOrder.Checked Then
                 SaveToLog("DefaultFanoutKeepOrder=False")
@@ -326,7 +326,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOKeepEdges_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOKeepEdges.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOKeepEdges.Checked Then
                 SaveToLog("DefaultFanoutKeepEdges=False")
@@ -372,7 +372,7 @@ Partial Public Class Defaults
         End If
     End Sub
     Private Sub FOCKDRC_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOCKDRC.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOCKDRC.Checked Then
                 SaveToLog("DefaultFanoutCheckDRC=False")
@@ -394,7 +394,7 @@ Partial Public Class Defaults
     ''' and 2 logs 3.
     ''' </summary>
     Private Sub FOPrecision0_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOPrecision0.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultFanoutPrecision=1")
         End If
@@ -404,7 +404,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultFanoutPrecision=1")
     End Sub
     Private Sub FOPrecision1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOPrecision1.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultFanoutPrecision=2")
         End If
@@ -414,7 +414,7 @@ Partial Public Class Defaults
         SaveToLog("DefaultFanoutPrecision=2")
     End Sub
     Private Sub FOPrecision2_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOPrecision2.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("DefaultFanoutPrecision=3")
         End If
@@ -426,7 +426,7 @@ Partial Public Class Defaults
     Private Sub FOClear_CheckedChanged(sender As Object, e As System.EventArgs) Handles FOClear.CheckedChanged
     End Sub
     Private Sub FORight_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FORight.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FORight.Checked Then
                 SaveToLog("DefaultFanoutRight=False")
@@ -520,7 +520,7 @@ Partial Public Class Defaults
     ''' keypress.
     ''' </summary>
     Private Sub OptMouseWheel_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles OptMouseWheel.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If OptMouseWheel.Checked Then
                 SaveToLog("MouseWheel=False")
@@ -597,7 +597,7 @@ Partial Public Class Defaults
     ''' toggled the box yet.
     ''' </summary>
     Private Sub FOUntangle_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles FOUntangle.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If FOUntangle.Checked Then
                 SaveToLog("DefaultFanoutUntangle=False")
@@ -619,7 +619,7 @@ Partial Public Class Defaults
     Private Sub OptSound_CheckedChanged(sender As Object, e As System.EventArgs) Handles OptSound.CheckedChanged
     End Sub
     Private Sub OptSound_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles OptSound.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If OptSound.Checked Then
                 SaveToLog("Sound=False")

@@ -137,8 +137,8 @@ Public Class FanOut
         End If
         FOErrMess += vbCrLf + "Reloading Current Project"
         Dim Res As Long = MsgBox(FOErrMess, MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Fanout Errors")
-        ' 6 is MsgBoxResult.Yes. Answering No keeps the project as the run left it.
-        If Res = 6 Then LoadProject(TempProjectName)
+        ' Answering No keeps the project as the run left it.
+        If Res = MsgBoxResult.Yes Then LoadProject(TempProjectName)
     End Sub
 
     Public Sub DoDoExecuteFanout()
@@ -292,7 +292,7 @@ Public Class FanOut
 
 #Region "ClearBeforeFanout"
     Private Sub ClearBeforeFanout_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ClearBeforeFanout.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If ClearBeforeFanout.Checked Then
                 SaveToLog("FanoutClearBefore=False")
@@ -321,7 +321,7 @@ Public Class FanOut
     ''' other KeyDown handlers invert Checked for the same reason.
     ''' </summary>
     Private Sub CenterGroups_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CenterGroups.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If CenterGroups.Checked Then
                 Precision0.Enabled = False
@@ -361,7 +361,7 @@ Public Class FanOut
 #Region "LeftEdge"
 
     Private Sub LeftEdge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles LeftEdge.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If LeftEdge.Checked Then
                 SaveToLog("FanoutLeft=False")
@@ -385,7 +385,7 @@ Public Class FanOut
 #Region "BottomEdge"
 
     Private Sub BottomEdge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles BottomEdge.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If BottomEdge.Checked Then
                 SaveToLog("FanoutBottom=False")
@@ -409,7 +409,7 @@ Public Class FanOut
 #Region "RightEdge"
 
     Private Sub RightEdge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles RightEdge.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If RightEdge.Checked Then
                 SaveToLog("FanoutRight=False")
@@ -433,7 +433,7 @@ Public Class FanOut
 #Region "TopEdge"
 
     Private Sub TopEdge_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TopEdge.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If TopEdge.Checked Then
                 SaveToLog("FanoutTop=False")
@@ -457,7 +457,7 @@ Public Class FanOut
 #Region "KeepOrder"
 
     Private Sub KeepOrder_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeepOrder.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If KeepOrder.Checked Then
                 SaveToLog("FanoutKeepOrder=False")
@@ -481,7 +481,7 @@ Public Class FanOut
 #Region "KeepEdges"
 
     Private Sub KeepEdges_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeepEdges.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If KeepEdges.Checked Then
                 SaveToLog("FanoutKeepEdges=False")
@@ -549,7 +549,7 @@ Public Class FanOut
     ''' radio buttons do the same.
     ''' </summary>
     Private Sub Precision0_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Precision0.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("FanoutPrecision=1")
         End If
@@ -563,7 +563,7 @@ Public Class FanOut
 
 #Region "Precision00"
     Private Sub Precision00_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Precision00.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("FanoutPrecision=2")
         End If
@@ -579,7 +579,7 @@ Public Class FanOut
 #Region "Precision000"
 
     Private Sub Precision000_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Precision000.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("FanoutPrecision=3")
         End If
@@ -595,7 +595,7 @@ Public Class FanOut
 #Region "PushPull"
 
     Private Sub PushPull_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PushPull.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If PushPull.Checked Then
                 SaveToLog("FanoutPushPull=False")
@@ -619,7 +619,7 @@ Public Class FanOut
 #Region "Keep Groups"
 
     Private Sub KeepGroups_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeepGroups.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If KeepGroups.Checked Then
                 SaveToLog("FanoutKeepGroups=False")
@@ -643,7 +643,7 @@ Public Class FanOut
 #Region "CKDRC"
 
     Private Sub CKDRC_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CKDRC.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If CKDRC.Checked Then
                 SaveToLog("FanoutCheckDRC=False")
@@ -669,7 +669,7 @@ Public Class FanOut
     ''' Logs on each press or click, whether or not All was already selected.
     ''' </summary>
     Private Sub All_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles All.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("Fanout=All")
         End If
@@ -685,7 +685,7 @@ Public Class FanOut
 #Region "Selected"
 
     Private Sub Selected_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Selected.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("Fanout=Selected")
         End If
@@ -701,7 +701,7 @@ Public Class FanOut
 #Region "Untangle"
 
     Private Sub Untangle_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Untangle.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             If Untangle.Checked Then
                 SaveToLog("FanoutUntangle=False")

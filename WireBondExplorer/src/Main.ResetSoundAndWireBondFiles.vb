@@ -18,10 +18,9 @@ Partial Public Class Main
 
         msg = "This will restore all variables and program settings back to the state they were in after installing the program." & vbCrLf & "Do you want to continue?"
         title = "Program Restore"
-        style = 36
-        ' 36 is Question plus YesNo, and a result of 6 is Yes.
+        style = MsgBoxStyle.Question Or MsgBoxStyle.YesNo
         result = MsgBox(msg, CType(style, MsgBoxStyle), title)
-        If result = 6 Then
+        If result = MsgBoxResult.Yes Then
             If My.Forms.FileView.WindowState <> FormWindowState.Normal Then WindowState = FormWindowState.Normal
             If WindowState <> FormWindowState.Normal Then WindowState = FormWindowState.Normal
             If My.Forms.Assign.Visible Then My.Forms.Assign.Close()
@@ -106,9 +105,9 @@ Partial Public Class Main
         Next
         msg = "Delete all " & Format(UBound(files), "") & " log files?"
         title = ".log file cleanup"
-        style = 36
+        style = MsgBoxStyle.Question Or MsgBoxStyle.YesNo
         result = MsgBox(msg, CType(style, MsgBoxStyle), title)
-        If result = 6 Then
+        If result = MsgBoxResult.Yes Then
             ' Stops one short of UBound so the empty trailing slot is never passed to File.Delete.
             For i = 0 To UBound(files) - 1
                 File.Delete(files(i))

@@ -494,7 +494,7 @@ Public Class Sel
     ''' logged, which is the opposite of the current one. This applies to every box's key handler.
     ''' </summary>
     Private Sub SelT1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelT1.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelT1.CheckState = CheckState.Unchecked Then
@@ -505,7 +505,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelT2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelT2.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelT2.CheckState = CheckState.Unchecked Then
@@ -516,7 +516,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelT3_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelT3.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelT3.CheckState = CheckState.Unchecked Then
@@ -528,7 +528,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelT4_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelT4.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelT4.CheckState = CheckState.Unchecked Then
@@ -539,7 +539,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelL_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelL.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelL.CheckState = CheckState.Unchecked Then
@@ -550,7 +550,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelB_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelB.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelB.CheckState = CheckState.Unchecked Then
@@ -561,7 +561,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelR_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelR.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
 
             If Not SelR.CheckState = CheckState.Unchecked Then
@@ -573,7 +573,7 @@ Public Class Sel
         End If
     End Sub
     Private Sub SelT_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelT.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
 
             LogCmd = True
 
@@ -633,7 +633,7 @@ Public Class Sel
     ''' The check has not toggled yet at KeyDown, so the negation of the current check is logged.
     ''' </summary>
     Private Sub SelNet_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelNet.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             ' If no net has focus, there is no net to log.
             If SelNet.SelectedIndex < 0 Then Exit Sub
             Dim selchk As Boolean
@@ -669,7 +669,7 @@ Public Class Sel
     End Sub
 
     Private Sub SelSBP_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelSBP.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("SelectBy=SBP")
         End If
@@ -691,7 +691,7 @@ Public Class Sel
     End Sub
 
     Private Sub SelCBP_KeyDown1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles SelCBP.KeyDown
-        If e.KeyValue = 32 Then
+        If e.KeyValue = Keys.Space Then
             LogCmd = True
             SaveToLog("SelectBy=CBP")
         End If
