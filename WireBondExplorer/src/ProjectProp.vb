@@ -327,19 +327,11 @@ Public Class ProjectProp
         ' keeps one spare slot at the end, so UBound is the count of used entries. Each kept pad
         ' goes into the spare slot, then the array grows by one.
         ReDim Pad(0)
-        SortedID.Items.Clear()
         For i = 0 To UBound(TmpPad) - 1
             If TmpPad(i).cbp.dieID <> CCid Then
                 Pad(UBound(Pad)) = TmpPad(i)
                 ReDim Preserve Pad(UBound(Pad) + 1)
-                ' SortedID collects each surviving die id once. When the id is already listed, the
-                ' jump skips the Add but the pad has already been kept.
-                For j = 0 To SortedID.Items.Count - 1
-                    If CVI(SortedID.Items(j).ToString) = TmpPad(i).cbp.dieID Then GoTo SKIP1
-                Next j
-                SortedID.Items.Add(Format(TmpPad(i).cbp.dieID))
             End If
-SKIP1:
         Next i
 
         ' Each pad on a die after the deleted one has its dieID lowered by one, so it follows its
