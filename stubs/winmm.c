@@ -4,7 +4,7 @@
    A small native library, because the Declare is a P/Invoke: Mono reaches it through the
    <dllmap dll="winmm.dll" target="libwinmm.so"/> in the program's App.config, so the call stays
    as written. The program's build compiles it with gcc into the output folder, beside the exe. */
-long PlaySoundA(const char *name, long module, long flags)
+int PlaySoundA(const char *name, void *module, unsigned int flags)
 {
     return 1;
 }

@@ -166,15 +166,17 @@ Public Class FileJobsTests
         Assert.Equal({"200.000", "200.000", "350.000"}, CBPZ)
     End Sub
 
-    ' Print to File: the report beside the project gives each die's thickness.
+    ' Print to File: the report beside the project gives each die's thickness, and the footprint
+    ' with its fractions.
     <Fact>
     Public Sub PrintToFileReportsEachDiesThickness()
         TwoDies()
         Assert.True(CCP.RunCCP("SaveProject=" & O & "two.prj"))
         Vars.PrintMode = Vars.PrintTypeOPTN.FILE_
-        M.SaveToFile(1, 100, 0, 0, 0)
+        M.SaveToFile(1, 100, 2.38, 2.38, 0.00566)
         Dim Line As String = File.ReadAllLines(O & "two.rtf").First(Function(L) L.Contains("Die Thickness"))
         Assert.Matches("Die Thickness \(z\) = 200 +150 ", Line)
+        Assert.Contains("Footprint Width   = 2.380 microns", File.ReadAllText(O & "two.rtf"))
     End Sub
 
     <Fact>
@@ -275,6 +277,11 @@ Public Class FileJobsTests
         Dim Lines() As String = File.ReadAllLines(O & "CHIPADie.doc")
         Assert.Equal(5, Lines.Length)
         Assert.Contains("Right   Rect   Ground  VSS", Lines(3))
+        ' Die -1: the selected pads of every die.
+        Vars.Pad(1).cbp.S = True : Vars.Pad(4).cbp.S = True
+        Reply("No")
+        Assert.True(Functions.ExportDie2Word(-1))
+        Assert.Equal(3, File.ReadAllLines(O & "SelectedDie.doc").Length)
     End Sub
 
     <Fact>

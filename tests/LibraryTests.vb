@@ -163,7 +163,8 @@ Public Class LibraryTests
     End Sub
 
     ' Typed values stay when a later typed line reopens Wire Bond Setup after 3DOK; each accepted
-    ' line is logged once as typed, a refused one not; each press of Apply logs one plain line.
+    ' line is logged once as typed, a refused one not; each press of Apply logs one plain line;
+    ' Cancel keeps the applied values.
     <Fact>
     Public Sub TypedWireSetupKeptAfterOKAndLogged()
         Dim Dir As String = SavedTwoWireProject("liqtest6")
@@ -192,6 +193,12 @@ Public Class LibraryTests
         WireBondExplorer.CCP.RunCCP("3DWBSU")
         Vars.WBSU.Close()
         Assert.Equal("3DCancel", WireBondExplorer.CCP.CmdList.Last(Function(L) L IsNot Nothing AndAlso L.StartsWith("3D")))
+        ' Cancel drops an edit that was not applied.
+        WireBondExplorer.CCP.RunCCP("3DWBSU")
+        Vars.WBSU.BLHval.Text = "500"
+        Vars.WBSU.BtonCancel.PerformClick()
+        WireBondExplorer.CCP.RunCCP("3DLREstimator")
+        Assert.Matches("Base Loop Height: +700\.000", IO.File.ReadAllText(Dir & "two_LR.doc"))
         WireBondExplorer.My.MyProject.Forms.TierProp.Dispose()
     End Sub
 

@@ -119,6 +119,10 @@ Public Class ToolsTests
         ' Die edge 1000 + distance 800 + half the SBP width 50.
         Assert.Equal(-1850000L, PadOf("1").sbp.X)
         Assert.True(Typed("TierCancel"))
+        ' With no dies the window does not open, and Apply is refused and changes nothing.
+        Functions.ClearDB()
+        Assert.False(Typed("TierApply"))
+        Assert.Equal(800000L, Vars.Project.Tiers(0).Dist)
     End Sub
 
     ' Delete Component from the window, as its button does after Yes, and typed: the window
@@ -227,6 +231,19 @@ Public Class ToolsTests
         Next
         Assert.True(Math.Abs(PadOf("4").sbp.Y - PadOf("2a").sbp.Y) >= 100000)
         Assert.True(Typed("FanoutCancel"))
+        ' Untangle on twin dies stacked alike: their pads share their points, so each twin pair
+        ' meets after every re-fan. The run still ends.
+        Functions.ClearDB()
+        For Each C As String In {"U1", "U2"}
+            File.WriteAllLines(Path.GetTempPath() & "Twin.pinlist", {"COMPONENT " & C, "PART TWIN", "DIE WIDTH 2000",
+                "DIE HEIGHT 1500", "DIE THICKNESS 200", "ORIGIN Center", "BACK BIAS NC", "PIN HEIGHT WIDTH X Y PKGPIN TYPE NET",
+                "1 80 60 -900 300 A1 Signal NETA", "2 80 60 -900 -300 A2 Signal NETC"})
+            Assert.True(Typed("LoadPinList=" & Path.GetTempPath() & "Twin.pinlist"))
+        Next
+        AssignAllToTier1()
+        Assert.True(Typed("FanoutUntangle=True"))
+        Assert.True(Typed("FanoutExecute"))
+        Assert.True(Typed("FanoutCancel"))
     End Sub
 
     <Fact>
@@ -241,6 +258,10 @@ Public Class ToolsTests
         Next
         Assert.True(Typed("SelectOK"))
         Assert.Equal("SelectOK", LastLogged())
+        ' Cancel is logged once.
+        Assert.True(Typed("SelectTool"))
+        Assert.True(Typed("SelectCancel"))
+        Assert.Equal({"SelectTool", "SelectCancel"}, CCP.CmdList.Skip(UBound(CCP.CmdList) - 2).Take(2))
     End Sub
 
     ' Three edges and no tier: the SBPs on those edges.

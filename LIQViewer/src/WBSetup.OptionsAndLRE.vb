@@ -4,15 +4,14 @@ Partial Public Class WBSetup
 #Region "Button"
 
     ''' <summary>
-    ''' Cancel still runs UpdateVals and the Apply handler before hiding. It differs from OK only by
-    ''' that Apply call and its log entry. Both set Cancel3D True and WBSUActive False.
+    ''' Cancel puts the stored values back into the controls before hiding, so edits not yet taken
+    ''' by Apply or OK are dropped. It differs from OK by that and its log entry. Both set Cancel3D
+    ''' True and WBSUActive False.
     ''' </summary>
     Private Sub BtonCancel_Click(sender As Object, e As EventArgs) Handles BtonCancel.Click
         ' ForceUpdate is raised only while VLIQ is visible.
         If VLIQ.Visible Then ForceUpdate = True
-        UpdateVals()
-        If VLIQ.Visible Then ForceUpdate = True
-        BtonApply_Click(sender, e)
+        LoadFormData()
         If VLIQ.Visible Then ForceUpdate = True
         Hide()
         WBSUActive = False

@@ -250,7 +250,7 @@ err_:
     Private Function CCPTierProp() As Boolean
         On Error GoTo err_
 
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo err_
 
         Return True
 
@@ -262,7 +262,7 @@ err_:
     Private Function CCPTierApply() As Boolean
         On Error GoTo err_
 
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo err_
 
         TierProp.Apply()
 
@@ -300,7 +300,7 @@ err_:
         ' success and the failure path.
         Tmp = Main.Cmd.Text
 
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo err_
         Val = CVI(Params.Lst(0))
         If Val >= 1 And Val <= 4 Then
             ' Tabs are zero-based. Tier 1 to 4 selects tab 0 to 3, and any other value falls
@@ -320,7 +320,7 @@ err_:
     Private Function CCPTierCancel() As Boolean
         On Error GoTo err_
 
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo err_
         TierProp.Close()
 
         Return True

@@ -67,7 +67,7 @@ ErrorHandler:
 
         ' The form is shown before the unit is checked, so it appears even when the option is
         ' rejected and False is returned.
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo ErrorHandler
 
         ' No tier number is read here. The unit comes from Params.Tail alone and is applied to all
         ' four tiers at once. UCase lets "m" and "u" match as well.

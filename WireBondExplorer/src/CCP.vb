@@ -262,7 +262,7 @@ SelDefTiersTabErr:
         On Error GoTo SelTiersTabErr
         Dim t As Integer
         Dim CmdText As String = Main.Cmd.Text
-        ShowTierProp()
+        If Not ShowTierProp() Then GoTo SelTiersTabErr
         t = CVI(Params.Lst(0))
         ' Unlike SelDefTiersTab, 3 or 4 parameters are accepted, and the tier window is shown even
         ' if the parameters are rejected.

@@ -121,6 +121,7 @@ Module FOFunctions
         Dim StartTime, EndTime As DateTime
 
         Dim FON As Integer = 0
+        Dim Pass As Integer = 0
 
 
         StartTime = Now
@@ -262,8 +263,11 @@ Module FOFunctions
         If Project.Fanout.Left Then
             ' ExecuteFOEdge has already written its result to Pad. The edge is then reloaded so
             ' crossing neighbours can be swapped, written back with the swap, and fanned out
-            ' again. There is no pass limit: the loop ends only when UnTangle returns False, and
-            ' any failing step abandons the whole run.
+            ' again. The loop ends when UnTangle returns False, or after as many swapping passes
+            ' as the edge has pads, so a pair that crosses after every re-fan (twin pads of stacked
+            ' dies share their CBP point) cannot hold the run. Any failing step abandons the whole
+            ' run.
+            Pass = 0
             Do
                 If Not ExecuteFOEdge("L") Then
                     GoTo Err
@@ -273,13 +277,14 @@ Module FOFunctions
                     GoTo Err
                 End If
 
-                If Not UnTangle() Then
+                If Pass = UBound(FOpad) OrElse Not UnTangle() Then
                     Exit Do
                 End If
 
                 If Not PutFOEdge("L") Then
                     GoTo Err
                 End If
+                Pass = Pass + 1
             Loop
             ' Sets the bar to the edge's mark, since an edge can finish in fewer passes.
             FanOutProgValue = LCProgL
@@ -287,6 +292,7 @@ Module FOFunctions
         End If
 
         If Project.Fanout.Bottom Then
+            Pass = 0
             Do
                 If Not ExecuteFOEdge("B") Then
                     GoTo Err
@@ -296,13 +302,14 @@ Module FOFunctions
                     GoTo Err
                 End If
 
-                If Not UnTangle() Then
+                If Pass = UBound(FOpad) OrElse Not UnTangle() Then
                     Exit Do
                 End If
 
                 If Not PutFOEdge("B") Then
                     GoTo Err
                 End If
+                Pass = Pass + 1
             Loop
             FanOutProgValue = LCProgB
             UpdateFOProg()
@@ -310,6 +317,7 @@ Module FOFunctions
 
         If Project.Fanout.Right Then
 
+            Pass = 0
             Do
                 If Not ExecuteFOEdge("R") Then
                     GoTo Err
@@ -319,13 +327,14 @@ Module FOFunctions
                     GoTo Err
                 End If
 
-                If Not UnTangle() Then
+                If Pass = UBound(FOpad) OrElse Not UnTangle() Then
                     Exit Do
                 End If
 
                 If Not PutFOEdge("R") Then
                     GoTo Err
                 End If
+                Pass = Pass + 1
             Loop
             FanOutProgValue = LCProgR
             UpdateFOProg()
@@ -333,6 +342,7 @@ Module FOFunctions
         End If
 
         If Project.Fanout.Top Then
+            Pass = 0
             Do
                 If Not ExecuteFOEdge("T") Then
                     GoTo Err
@@ -342,13 +352,14 @@ Module FOFunctions
                     GoTo Err
                 End If
 
-                If Not UnTangle() Then
+                If Pass = UBound(FOpad) OrElse Not UnTangle() Then
                     Exit Do
                 End If
 
                 If Not PutFOEdge("T") Then
                     GoTo Err
                 End If
+                Pass = Pass + 1
             Loop
             FanOutProgValue = LCProgT
             UpdateFOProg()

@@ -236,7 +236,7 @@ L1:
             End If
         End If
         If UBound(Pad) > 0 Then
-            FILE_NAME = Project.Die(D).Part & "Die.doc"
+            FILE_NAME = If(D = -1, "Selected", Project.Die(D).Part) & "Die.doc"
         End If
         Dim ExcelFile = GetPath(CurrentProject) & FILE_NAME
         LogCmd = True

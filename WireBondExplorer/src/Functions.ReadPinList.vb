@@ -25,7 +25,7 @@ Partial Module Functions
             st2 = InStr(TmpStr, "[SUBSTRATE BOND PADS]")
             en1 = InStr(TmpStr, "[WIREBONDS]")
             en2 = InStr(TmpStr, "[STITCHES]")
-            sw = InStr(TmpStr, "[DIE AATTACCH PAD]")
+            sw = InStr(TmpStr, "[DIE ATTACH PAD]")
             en = InStr(TmpStr, "[END LIQ]")
             ' Any section marker ends this section. True leaves the reader just after the marker
             ' line for the next section reader.

@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 Partial Module Functions
     Private Const MyProductName As String = "KeyCodeDemoV1"
     Public dpiX As Integer, dpiY As Integer
-    Public Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Long, ByVal dwflags As Long) As Long
+    Public Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As IntPtr, ByVal dwflags As Integer) As Integer
     Public FeatureList(15) As Boolean
     Public View3D As New LIQViewer.V3DFunctions
 

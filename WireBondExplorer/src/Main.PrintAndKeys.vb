@@ -183,7 +183,7 @@ PrintErr:
     End Sub
 
     Sub SaveToFile(ByVal ZF As Single, ByVal IB As Integer, _
-        ByVal FPH As Integer, ByVal FPW As Integer, ByVal FPA As Integer)
+        ByVal FPH As Single, ByVal FPW As Single, ByVal FPA As Single)
         Dim i As Integer = 0 ' working bond
         Dim s As String = ""
         Dim bh As Integer

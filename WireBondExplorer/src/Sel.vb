@@ -6,7 +6,7 @@ Public Class Sel
     End Sub
 
     Private Sub Sel_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        ' If the dialog closed without Cancel setting FanoutClosedLogged, a SelectCancel is logged
+        ' If the dialog closed without Cancel setting SelectClosedLogged, a SelectCancel is logged
         ' here.
         If SelectClosedLogged = False Then
             LogCmd = True
@@ -485,7 +485,7 @@ Public Class Sel
         LogCmd = True
         SaveToLog("SelectCancel")
         ' This flag stops the Disposed handler from writing a second SelectCancel.
-        FanoutClosedLogged = True
+        SelectClosedLogged = True
         Me.Close()
     End Sub
 
